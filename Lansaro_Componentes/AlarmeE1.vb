@@ -1,0 +1,2 @@
+Public Class AlarmeE1
+End Class

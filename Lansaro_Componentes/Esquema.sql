@@ -1,0 +1,58 @@
+-- Esquema MariaDB da suite Lansaro. Carregado no banco padrão (lansaro) e no banco que faz as
+-- vezes do SQL Server nesta máquina (lansaro_sqlserver); pode ser carregado de novo.
+
+CREATE TABLE IF NOT EXISTS configuracao_gravacao (
+  codigo INT NOT NULL PRIMARY KEY,
+  caminho_arquivo_audio VARCHAR(255) NOT NULL,
+  formato_gravacao INT NOT NULL,
+  grava_24h TINYINT NOT NULL DEFAULT 0,
+  duracao_minima INT NOT NULL DEFAULT 0,
+  duracao_maxima INT NOT NULL DEFAULT 0
+);
+
+CREATE TABLE IF NOT EXISTS configuracao_canal_gravacao (
+  numero_canal INT NOT NULL,
+  idioma INT NOT NULL,
+  descricao VARCHAR(100) NOT NULL,
+  PRIMARY KEY (numero_canal, idioma)
+);
+
+CREATE TABLE IF NOT EXISTS configuracao_multilinhas (
+  codigo INT NOT NULL PRIMARY KEY,
+  porta_udp INT NOT NULL
+);
+
+-- Ligações do mês; ServicoDeMigracaoDeLigacao as envia para ligacao_total.
+CREATE TABLE IF NOT EXISTS ligacao_mes (
+  codigo INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  codigo_usuario INT NOT NULL DEFAULT 0,
+  numero_bina VARCHAR(50) NOT NULL DEFAULT '',
+  numero_canal INT NOT NULL,
+  tipo_ligacao INT NOT NULL,
+  ramal VARCHAR(20) NOT NULL DEFAULT '',
+  observacao VARCHAR(255) NOT NULL DEFAULT '',
+  serial_hardware VARCHAR(50) NOT NULL DEFAULT '',
+  software_gerador INT NOT NULL,
+  data_inicio DATETIME NOT NULL,
+  data_fim DATETIME NULL,
+  codigo_ocorrencia INT NOT NULL DEFAULT 0,
+  converteu_mp3 TINYINT NOT NULL DEFAULT 0,
+  nome_arquivo VARCHAR(255) NOT NULL,
+  duracao INT NOT NULL DEFAULT 0,
+  usuario_logado VARCHAR(50) NOT NULL DEFAULT ''
+);
+
+CREATE TABLE IF NOT EXISTS ligacao_total LIKE ligacao_mes;
+
+-- Ligações em curso, uma por produto e canal, gravadas pelo gravador para os supervisores.
+CREATE TABLE IF NOT EXISTS ligacao_em_andamento (
+  produto INT NOT NULL,
+  numero_canal INT NOT NULL,
+  data_inicio VARCHAR(10) NOT NULL,
+  data_fim VARCHAR(10) NOT NULL DEFAULT '',
+  hora_inicio VARCHAR(8) NOT NULL,
+  hora_fim VARCHAR(8) NOT NULL DEFAULT '',
+  bina VARCHAR(50) NOT NULL DEFAULT '',
+  nome_arquivo VARCHAR(255) NOT NULL DEFAULT '',
+  PRIMARY KEY (produto, numero_canal)
+);

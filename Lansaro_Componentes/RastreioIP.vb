@@ -1,0 +1,3 @@
+Public Class RastreioIP
+
+End Class
