@@ -2,24 +2,30 @@ Namespace Utilidades
 
     Public Class UtilDiretorio
 
+        ''' <summary>
+        ''' A pasta do dia (yyyy_MM_dd) dentro de Diretorio, criada quando não existe.
+        ''' </summary>
         Public Shared Function ObtenhaDiretorioDoDia(ByVal Diretorio As String) As String
-            Throw New NotImplementedException()
+            Return Directory.CreateDirectory(Path.Combine(Diretorio, Now.ToString("yyyy_MM_dd"))).FullName
         End Function
 
         Public Shared Function DiretorioEhValido(ByVal Diretorio As String) As Boolean
-            Throw New NotImplementedException()
+            Return Not String.IsNullOrEmpty(Diretorio) AndAlso Directory.Exists(Diretorio)
         End Function
 
+        ''' <summary>
+        ''' O conversor Lame.exe, na pasta do programa.
+        ''' </summary>
         Public Shared Function ObtenhaConversorMp3Lame() As String
-            Throw New NotImplementedException()
+            Return Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Lame.exe")
         End Function
 
         Public Shared Function ObtenhaDiretorioImagensDiretorioApp() As String
-            Throw New NotImplementedException()
+            Return Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Imagens")
         End Function
 
         Public Shared Function ObtenhaDiretorioImagemUsuarios() As String
-            Throw New NotImplementedException()
+            Return Path.Combine(ObtenhaDiretorioImagensDiretorioApp(), "Usuarios")
         End Function
 
     End Class
