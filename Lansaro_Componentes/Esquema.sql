@@ -56,3 +56,7 @@ CREATE TABLE IF NOT EXISTS ligacao_em_andamento (
   nome_arquivo VARCHAR(255) NOT NULL DEFAULT '',
   PRIMARY KEY (produto, numero_canal)
 );
+
+-- Configuração inicial desta máquina (o configurador a altera).
+INSERT IGNORE INTO configuracao_gravacao VALUES (1, '/var/lib/lansaro/gravacoes', 2, 0, 0, 60);
+INSERT IGNORE INTO configuracao_multilinhas VALUES (1, 7010);

@@ -1,25 +1,56 @@
+Imports System.Globalization
+Imports Lansaro_Componentes.Enumeradores
+Imports Lansaro_Componentes.ObjetosDeNegocio
+
 Namespace Utilidades
 
+    ''' <summary>
+    ''' O nome das gravações: yyyyMMdd_HHmmss_CCC_P_SERIAL_BINA.ext (data e hora do início, canal com
+    ''' três dígitos, código do produto, serial do hardware e bina, estes dois podendo ser vazios),
+    ''' .rec enquanto grava, .wav ao finalizar e .mp3 depois da conversão, na pasta do dia yyyy_MM_dd.
+    ''' </summary>
     Public Class UtilArquivoWavLansaro
 
-        Public Shared Function ObtenhaObjetoLigacaoPeloNomeDoArquivo(ByVal Arquivo As String) As ObjetosDeNegocio.Ligacao
-            Throw New NotImplementedException()
+        Public Shared Function ObtenhaNomeDoArquivo(ByVal Ligacao As Ligacao) As String
+            Return String.Format("{0}_{1}_{2:000}_{3}_{4}_{5}", Ligacao.DataDeInicioLigacao.ToString("yyyyMMdd"), Ligacao.HoraInicioLigacao.ToString("HHmmss"),
+                                 Ligacao.NumeroDoCanal, CInt(Ligacao.SoftwareGerador), Ligacao.SerialDoHardware, Ligacao.NumeroDaBina)
         End Function
 
-        Public Shared Function ObtenhaObjetoLigacaoNomeArquivoLansaroAntigo(ByVal Arquivo As String) As ObjetosDeNegocio.Ligacao
+        ''' <summary>
+        ''' O nome depois da última barra, \ ou /.
+        ''' </summary>
+        Public Shared Function ObtenhaNomeSemPasta(ByVal Arquivo As String) As String
+            Return Arquivo.Substring(Arquivo.LastIndexOfAny({"\"c, "/"c}) + 1)
+        End Function
+
+        ''' <summary>
+        ''' A ligação que o nome do arquivo descreve (NomeDoArquivo é o texto recebido); Nothing quando
+        ''' o nome não segue a convenção.
+        ''' </summary>
+        Public Shared Function ObtenhaObjetoLigacaoPeloNomeDoArquivo(ByVal Arquivo As String) As Ligacao
+            Dim Partes() As String = Path.GetFileNameWithoutExtension(ObtenhaNomeSemPasta(Arquivo)).Split("_"c)
+            Dim Inicio As Date
+            Dim Canal, Produto As Integer
+            If Partes.Length <> 6 OrElse Not Date.TryParseExact(Partes(0) & Partes(1), "yyyyMMddHHmmss", CultureInfo.InvariantCulture, DateTimeStyles.None, Inicio) _
+                OrElse Not Integer.TryParse(Partes(2), Canal) OrElse Not Integer.TryParse(Partes(3), Produto) Then Return Nothing
+            Return New Ligacao("", Partes(5), Canal, TipoDeLigacao.Recebida, "", New List(Of Contato), "", Partes(4), CType(Produto, ProdutosLansaro), Inicio, Inicio,
+                               Inicio, Inicio, 0, True, False, Arquivo, 0, "", "")
+        End Function
+
+        Public Shared Function ObtenhaObjetoLigacaoNomeArquivoLansaroAntigo(ByVal Arquivo As String) As Ligacao
             Throw New NotImplementedException()
         End Function
 
         Public Shared Function ArquivoJaFoiConvertidoParaMp3(ByVal ArquivoWav As String) As Boolean
-            Throw New NotImplementedException()
+            Return File.Exists(Path.ChangeExtension(ArquivoWav, ".mp3"))
         End Function
 
         Public Shared Function ExisteArquivoWavDoArquivoMp3(ByVal ArquivoMp3 As String) As Boolean
-            Throw New NotImplementedException()
+            Return File.Exists(Path.ChangeExtension(ArquivoMp3, ".wav"))
         End Function
 
         Public Shared Function ObtenhaNomeDoArquivoGravacaoSemExtensao(ByVal Arquivo As String) As String
-            Throw New NotImplementedException()
+            Return Path.Combine(Path.GetDirectoryName(Arquivo), Path.GetFileNameWithoutExtension(Arquivo))
         End Function
 
     End Class
