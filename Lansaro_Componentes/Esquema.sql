@@ -60,3 +60,23 @@ CREATE TABLE IF NOT EXISTS ligacao_em_andamento (
 -- Configuração inicial desta máquina (o configurador a altera).
 INSERT IGNORE INTO configuracao_gravacao VALUES (1, '/var/lib/lansaro/gravacoes', 2, 0, 0, 60);
 INSERT IGNORE INTO configuracao_multilinhas VALUES (1, 7010);
+
+-- Gravações deletadas (o nome como em ligacao_mes, relativo à pasta das gravações).
+CREATE TABLE IF NOT EXISTS ligacao_deletada (
+  codigo INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  nome_arquivo VARCHAR(255) NOT NULL,
+  numero_bina VARCHAR(50) NOT NULL DEFAULT '',
+  data_deletado DATETIME NOT NULL,
+  descricao_ocorrencia VARCHAR(255) NOT NULL DEFAULT '',
+  usuario_logado VARCHAR(50) NOT NULL DEFAULT ''
+);
+
+-- Alarmes da placa E1 (códigos 1, 2, 4, 8, 16, 64, 128, 256; 255 e 999 erro geral).
+CREATE TABLE IF NOT EXISTS alarme_e1 (
+  codigo INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  codigo_alarme INT NOT NULL,
+  status_alarme VARCHAR(50) NOT NULL DEFAULT '',
+  data_alarme DATETIME NOT NULL,
+  numero_bina VARCHAR(50) NOT NULL DEFAULT '',
+  arquivo_em_gravacao VARCHAR(255) NOT NULL DEFAULT ''
+);

@@ -1,5 +1,8 @@
 Namespace ObjetosDeNegocio
 
+    ''' <summary>
+    ''' Uma gravação deletada: o arquivo, a bina, quando foi deletada, o motivo e quem deletou.
+    ''' </summary>
     Public Class LigacaoDeletada
 
         Public Sub New(ByVal NomeDoArquivo As String, ByVal NumeroDaBina As String, ByVal DataDeDeletado As Date, ByVal DataHoraDeletado As Date, ByVal DescricaoOcorrencia As String)
@@ -15,6 +18,25 @@ Namespace ObjetosDeNegocio
         Public Property DataDeDeletado As Date
         Public Property DataHoraDeletado As Date
         Public Property DescricaoOcorrencia As String
+        Public Property UsuarioLogado As String = ""
+
+        Public ReadOnly Property Bina As String
+            Get
+                Return NumeroDaBina
+            End Get
+        End Property
+
+        Public ReadOnly Property DataFormatada As String
+            Get
+                Return DataDeDeletado.ToString("dd/MM/yyyy")
+            End Get
+        End Property
+
+        Public ReadOnly Property HoraFormatada As String
+            Get
+                Return DataHoraDeletado.ToString("HH:mm:ss")
+            End Get
+        End Property
 
     End Class
 

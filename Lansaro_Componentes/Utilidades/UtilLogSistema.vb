@@ -25,8 +25,22 @@ Namespace Utilidades
             End SyncLock
         End Sub
 
+        ''' <summary>
+        ''' As linhas que GereLog escreveu para o produto (pelo código) nos dias de DataInicio a DataFim.
+        ''' </summary>
         Public Shared Function ObtenhaLogs(ByVal DataInicio As Date, ByVal DataFim As Date, ByVal Produto As ProdutosLansaro) As List(Of LogDeSistema)
-            Throw New NotImplementedException()
+            Dim Lista As New List(Of LogDeSistema)
+            Dim Dia As Date = DataInicio.Date
+            Do While Dia <= DataFim.Date
+                Dim Arquivo As String = Path.Combine(ObtenhaDiretorioDeLogs(Produto), Dia.ToString("yyyyMMdd") & ".log")
+                If File.Exists(Arquivo) Then
+                    For Each Linha As String In File.ReadAllLines(Arquivo)
+                        If Linha.Length >= 20 Then Lista.Add(New LogDeSistema(Linha.Substring(0, 10), Linha.Substring(11, 8), Linha.Substring(20)))
+                    Next
+                End If
+                Dia = Dia.AddDays(1)
+            Loop
+            Return Lista
         End Function
 
     End Class
