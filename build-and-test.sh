@@ -8,6 +8,11 @@ mysql -e "CREATE DATABASE IF NOT EXISTS lansaro; CREATE DATABASE IF NOT EXISTS l
   GRANT ALL ON lansaro.* TO 'lansaro'@'localhost'; GRANT ALL ON lansaro_sqlserver.* TO 'lansaro'@'localhost';"
 for banco in lansaro lansaro_sqlserver; do mysql "$banco" < Lansaro_Componentes/Esquema.sql; done
 dotnet build Lansaro.slnx
+# Stand-ins (stubs/) beside PelraNix and its tests: Lame.exe and the ACM library libMsacm32.so.
+programa=002_PelraNix/src/bin/Debug/net48
+gcc -shared -fPIC -o "$programa/libMsacm32.so" stubs/Msacm32.c -lmpg123
+cp stubs/Lame.exe "$programa/"
+cp "$programa/libMsacm32.so" stubs/Lame.exe 002_PelraNix/PelraNix.Tests/bin/Debug/net48/
 runner="$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 export MONO_IOMAP=all
 status=0

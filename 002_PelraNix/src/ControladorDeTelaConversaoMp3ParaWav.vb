@@ -17,7 +17,7 @@ Public Class ControladorDeTelaConversaoMp3ParaWav
             If ConversaoOk() = False Then Exit Sub
             UtilBarraDeProgressao.AtualizeBarraDeProgressao()
 
-            Dim Arquivo As String = _Tela.ArquivoParaConversao.Replace(".mp3", ".wav ")
+            Dim Arquivo As String = _Tela.ArquivoParaConversao.Replace(".mp3", ".wav")
 
             Dim ReadLer As New Mp3FileReader(_Tela.ArquivoParaConversao)
             UtilBarraDeProgressao.AtualizeBarraDeProgressao()

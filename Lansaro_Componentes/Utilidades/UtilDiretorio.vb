@@ -14,10 +14,11 @@ Namespace Utilidades
         End Function
 
         ''' <summary>
-        ''' O conversor Lame.exe, na pasta do programa.
+        ''' O conversor Lame.exe, na pasta do programa (a desta biblioteca, que fica ao lado dele; a
+        ''' do domínio é outra quando um executor de testes carrega o programa).
         ''' </summary>
         Public Shared Function ObtenhaConversorMp3Lame() As String
-            Return Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Lame.exe")
+            Return Path.Combine(Path.GetDirectoryName(GetType(UtilDiretorio).Assembly.Location), "Lame.exe")
         End Function
 
         Public Shared Function ObtenhaDiretorioImagensDiretorioApp() As String
