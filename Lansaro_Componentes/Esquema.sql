@@ -56,3 +56,42 @@ CREATE TABLE IF NOT EXISTS ligacao_em_andamento (
   nome_arquivo VARCHAR(255) NOT NULL DEFAULT '',
   PRIMARY KEY (produto, numero_canal)
 );
+
+-- Canais de gravação ativos ou inativos (ServicoDeCanal); um canal sem registro conta como ativo.
+CREATE TABLE IF NOT EXISTS canal (
+  numero_canal INT NOT NULL PRIMARY KEY,
+  codigo_usuario INT NOT NULL DEFAULT 0,
+  descricao VARCHAR(100) NOT NULL DEFAULT '',
+  esta_ativo TINYINT(1) NOT NULL DEFAULT 1,
+  observacao VARCHAR(255) NOT NULL DEFAULT ''
+);
+
+-- Produtos do configurador (ServicoDeProdutoLansaro): um bloco por produto na janela principal.
+CREATE TABLE IF NOT EXISTS produto_lansaro (
+  produto INT NOT NULL PRIMARY KEY,
+  descricao VARCHAR(100) NOT NULL,
+  esta_instalado TINYINT(1) NOT NULL DEFAULT 0
+);
+
+INSERT IGNORE INTO produto_lansaro (produto, descricao, esta_instalado) VALUES
+  (10, 'Rastreio USB', 1), (11, 'Rastreio IP', 0), (12, 'Rastreio E1', 0), (13, 'Voip', 0);
+
+-- Usuários dos canais (ServicoDeUsuarioDeCanal).
+CREATE TABLE IF NOT EXISTS usuario_canal (
+  codigo INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  numero_canal INT NOT NULL,
+  nome VARCHAR(100) NOT NULL,
+  ramal VARCHAR(20) NOT NULL DEFAULT '',
+  email VARCHAR(100) NOT NULL DEFAULT '',
+  telefone VARCHAR(30) NOT NULL DEFAULT '',
+  celular VARCHAR(30) NOT NULL DEFAULT '',
+  departamento VARCHAR(100) NOT NULL DEFAULT '',
+  cargo VARCHAR(100) NOT NULL DEFAULT '',
+  login VARCHAR(50) NOT NULL DEFAULT '',
+  observacao VARCHAR(255) NOT NULL DEFAULT ''
+);
+
+-- Executáveis da gravação monitorados (ServicoDeGerenciadorDeServicos).
+CREATE TABLE IF NOT EXISTS arquivo_exe_monitoramento (
+  nome_arquivo VARCHAR(255) NOT NULL PRIMARY KEY
+);
