@@ -12,6 +12,6 @@ runner="$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')
 export MONO_IOMAP=all
 status=0
 for testes in */*.Tests/bin/Debug/net48/*.Tests.dll; do
-  xvfb-run -a mono "$runner" "$testes" -noshadow || status=1
+  xvfb-run -a mono "$runner" "$testes" -noshadow -appdomains denied || status=1
 done
 exit $status
