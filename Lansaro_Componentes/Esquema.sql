@@ -56,3 +56,15 @@ CREATE TABLE IF NOT EXISTS ligacao_em_andamento (
   nome_arquivo VARCHAR(255) NOT NULL DEFAULT '',
   PRIMARY KEY (produto, numero_canal)
 );
+
+-- Ocorrências dos gravadores por produto (1 Monolinha USB, 2 Multilinhas, 5 Liner); o código de
+-- cada ocorrência tem o sentido do seu produto (ObjetosDeNegocio.Ocorrencia).
+CREATE TABLE IF NOT EXISTS ocorrencia (
+  codigo INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  codigo_ocorrencia INT NOT NULL,
+  produto INT NOT NULL,
+  serial_hardware VARCHAR(50) NOT NULL DEFAULT '',
+  data_ocorrencia DATETIME NOT NULL,
+  hora_ocorrencia DATETIME NOT NULL,
+  numero_canal INT NOT NULL DEFAULT 0
+);

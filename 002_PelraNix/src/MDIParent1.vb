@@ -155,7 +155,7 @@ Public Class MDIParent1
     End Sub
 
     Private Sub OcorrênciasGravadorLinerToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles OcorrênciasGravadorLinerToolStripMenuItem.Click
-
+        UtilDesktop.AbraJanela(Me, frmOcorrenciasLiner.GetType)
     End Sub
 
     Private Sub MigradorTabelaDeContatosToolStripMenuItem_Click(sender As Object, e As EventArgs) Handles MigradorTabelaDeContatosToolStripMenuItem.Click
