@@ -98,6 +98,7 @@ CREATE TABLE IF NOT EXISTS usuario_canal (
 -- Executáveis da gravação monitorados (ServicoDeGerenciadorDeServicos).
 CREATE TABLE IF NOT EXISTS arquivo_exe_monitoramento (
   nome_arquivo VARCHAR(255) NOT NULL PRIMARY KEY
+);
 
 -- Ocorrências dos gravadores por produto (1 Monolinha USB, 2 Multilinhas, 5 Liner); o código de
 -- cada ocorrência tem o sentido do seu produto (ObjetosDeNegocio.Ocorrencia).
