@@ -37,7 +37,7 @@ public class UtilCanalTests : IDisposable
     {
         UtilCanal.CadastreCanalDeGravacao(803, false);
         // Sem o arquivo de configurações a conexão não abre e o serviço falha.
-        string Config = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Lansaro.config");
+        string Config = Path.Combine(Path.GetDirectoryName(typeof(ConexaoGenerica).Assembly.Location), "Lansaro.config");
         File.Move(Config, Config + ".fora");
         try
         {
