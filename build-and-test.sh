@@ -10,8 +10,15 @@ for banco in lansaro lansaro_sqlserver; do mysql "$banco" < Lansaro_Componentes/
 dotnet build Lansaro.slnx
 runner="$(dotnet nuget locals global-packages -l | sed 's/^global-packages: //')xunit.runner.console/2.9.3/tools/net48/xunit.console.exe"
 export MONO_IOMAP=all
-status=0
+# Each run is judged by its summary line: Mono's WinForms can crash in a finalizer while the
+# process exits, after the summary, which makes the exit code useless.
+passed=0; failed=0
 for testes in */*.Tests/bin/Debug/net48/*.Tests.dll; do
-  xvfb-run -a mono "$runner" "$testes" -noshadow -appdomains denied || status=1
+  resumo=$(xvfb-run -a mono "$runner" "$testes" -noshadow -appdomains denied 2>&1 | tee /dev/stderr | grep -E "^ +[A-Za-z.]+ +Total: " || true)
+  total=$(sed -nE 's/.*Total: ([0-9]+), Errors: ([0-9]+), Failed: ([0-9]+).*/\1/p' <<< "$resumo")
+  falhas=$(sed -nE 's/.*Total: ([0-9]+), Errors: ([0-9]+), Failed: ([0-9]+).*/\2+\3/p' <<< "$resumo")
+  if [ -z "$total" ]; then echo "$testes: no summary"; failed=$((failed + 1)); continue; fi
+  passed=$((passed + total - (falhas))); failed=$((failed + falhas))
 done
-exit $status
+echo "$passed passed, $failed failed"
+[ "$failed" -eq 0 ] && [ "$passed" -gt 0 ]

@@ -29,23 +29,23 @@ Public Class OcorrenciasTests
         Dim Registre = Sub(Cod As Integer, Prod As Integer, Data As Date, Canal As Integer) Servico.RegistreOcorrencia(New Ocorrencia(Cod, CType(Prod, ProdutosLansaro), "T4-" & Prod, Data, Data, Canal))
         Registre(Codigo, Produto, #3/5/2019 8:15:00 AM#, 1)
         Registre(Codigo, Produto, #3/5/2019 5:40:00 PM#, 2)
-        Registre(Codigo, Produto, #3/12/2019 11:59:00 PM#, 3)
+        Registre(Codigo, Produto, #3/31/2019 11:59:00 PM#, 3)
         Registre(OutroCodigo, Produto, #3/5/2019 9:00:00 AM#, 1)
         Registre(Codigo, If(Produto = 2, 1, 2), #3/5/2019 10:00:00 AM#, 1)
-        Registre(Codigo, Produto, #3/13/2019#, 1)
+        Registre(Codigo, Produto, #4/1/2019#, 1)
         Registre(Codigo, Produto, #2/28/2019 11:00:00 PM#, 1)
 
         Dim Tela As Form = AbraPeloMenu(Of Form)(Menu)
         Marque(Tela, Tipo, True)
         Escreva(Tela, "mskDtInicio", "01/03/2019")
-        Escreva(Tela, "mskDataFim", "12/03/2019")
+        Escreva(Tela, "mskDataFim", "31/03/2019")
         Assert.Empty(Clique(Tela, "btoOk"))
 
         Dim Grade As DataGridView = CType(Campo(Tela, NomeDaGrade), DataGridView)
-        Assert.Equal({$"T4-{Produto}|05/03/2019|08:15:00|1|{Descricao}", $"T4-{Produto}|05/03/2019|17:40:00|2|{Descricao}", $"T4-{Produto}|12/03/2019|23:59:00|3|{Descricao}"},
+        Assert.Equal({$"T4-{Produto}|05/03/2019|08:15:00|1|{Descricao}", $"T4-{Produto}|05/03/2019|17:40:00|2|{Descricao}", $"T4-{Produto}|31/03/2019|23:59:00|3|{Descricao}"},
                      Linhas(Grade).Select(Function(L) $"{L.Cells(0).Value}|{CDate(L.Cells(1).Value):dd/MM/yyyy}|{L.Cells(2).Value}|{L.Cells(3).Value}|{L.Cells(4).Value}"))
         Dim Grafico As Chart = CType(Campo(Tela, "GraficoOcorrencias"), Chart)
-        Assert.Equal(Enumerable.Range(1, 31).Select(Function(Dia) $"{Dia}:{If(Dia = 5, 2, If(Dia = 12, 1, 0))}"),
+        Assert.Equal(Enumerable.Range(1, 31).Select(Function(Dia) $"{Dia}:{If(Dia = 5, 2, If(Dia = 31, 1, 0))}"),
                      Grafico.Series(0).Points.Select(Function(P) $"{P.XValue}:{P.YValues(0)}"))
     End Sub
 

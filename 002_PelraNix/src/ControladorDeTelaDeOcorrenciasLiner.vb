@@ -39,12 +39,12 @@ Public Class ControladorDeTelaDeOcorrenciasLiner
     End Sub
 
     ''' <summary>
-    ''' The chart has 30 points, for days 1 to 30. Index 30 stays 0, and occurrences on day 31 are
-    ''' shown in the grid but not charted. For example, two occurrences on day 3 put 2 in Array(2).
+    ''' The chart has 31 points, for days 1 to 31. For example, two occurrences on day 3 put 2 in
+    ''' Array(2).
     ''' </summary>
     Private Sub CarregaEixoX(ByVal Lista As List(Of Ocorrencia))
         Dim Array(30) As Double
-        For Intervalo As Integer = 1 To 30
+        For Intervalo As Integer = 1 To 31
             If DiaExiste(Lista, Intervalo) Then
                 Array(Intervalo - 1) = ObtenhaQuantidadeDeOcorrenciasNoMesmoDia(Lista, Intervalo)
             Else

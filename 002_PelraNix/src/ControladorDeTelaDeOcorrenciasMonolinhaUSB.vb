@@ -45,9 +45,9 @@ Public Class ControladorDeTelaDeOcorrenciasMonolinhaUSB
 
     Private Sub CarregaEixoX(ByVal Lista As List(Of Ocorrencia))
         ' Day N is stored at index N - 1; for example, 4 occurrences on day 5 give Data(4) = 4.
-        ' Only days 1 to 30 are filled.
+        ' Days 1 to 31 are filled.
         Dim Data(30) As Double
-        For i = 1 To 30
+        For i = 1 To 31
             If DiaExiste(Lista, i) Then
                 Data(i - 1) = ObtenhaQuantidadeDeOcorrenciasNoMesmoDia(Lista, i)
             Else

@@ -43,9 +43,9 @@ Public Class ControladorDeTelaDeOcorrenciasMultilinhas
 
     Private Sub CarregaEixoX(ByVal Lista As List(Of Ocorrencia))
         ' Index is day minus one; for example, 3 occurrences on day 10 give Data(9) = 3. Days 1 to
-        ' 30 are filled.
+        ' 31 are filled.
         Dim Data(30) As Double
-        For i = 1 To 30
+        For i = 1 To 31
             If DiaExiste(Lista, i) Then
                 Data(i - 1) = ObtenhaQuantidadeDeOcorrenciasNoMesmoDia(Lista, i)
             Else
