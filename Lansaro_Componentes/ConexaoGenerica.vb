@@ -20,6 +20,8 @@ Public Class ConexaoGenerica
         If String.IsNullOrEmpty(StringDeConexao) Then StringDeConexao = Servicos.ServicoDeConfiguracaoBancoDeDados.ObtenhaStringDeConexao(Servicos.ServicoDeConfiguracaoBancoDeDados.TipoPadrao)
         If String.IsNullOrEmpty(Provedor) Then Provedor = If(StringDeConexao.StartsWith("Provider=", StringComparison.OrdinalIgnoreCase), "System.Data.OleDb", "MySqlConnector")
         If Provedor = "System.Data.OleDb" Then
+            ' No Mono o construtor do OleDbConnection falha e o finalizador do objeto derruba o processo.
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then Throw New PlatformNotSupportedException("OLE DB (Access) só existe no Windows.")
             _Conexao = New OleDb.OleDbConnection(StringDeConexao)
         Else
             _Conexao = New MySqlConnector.MySqlConnection(StringDeConexao)

@@ -60,3 +60,43 @@ CREATE TABLE IF NOT EXISTS ligacao_em_andamento (
 -- Configuração inicial desta máquina (o configurador a altera).
 INSERT IGNORE INTO configuracao_gravacao VALUES (1, '/var/lib/lansaro/gravacoes', 2, 0, 0, 60);
 INSERT IGNORE INTO configuracao_multilinhas VALUES (1, 7010);
+
+-- Contatos do sistema (ServicoDeContato) e seus telefones (codigo_contato: o contato dono).
+CREATE TABLE IF NOT EXISTS contato (
+  codigo INT NOT NULL PRIMARY KEY,
+  codigo_usuario INT NOT NULL DEFAULT 0,
+  nome VARCHAR(100) NOT NULL,
+  empresa VARCHAR(100) NOT NULL DEFAULT '',
+  endereco VARCHAR(255) NOT NULL DEFAULT '',
+  bairro VARCHAR(100) NOT NULL DEFAULT '',
+  cidade VARCHAR(100) NOT NULL DEFAULT '',
+  estado VARCHAR(50) NOT NULL DEFAULT '',
+  cep VARCHAR(20) NOT NULL DEFAULT '',
+  complemento VARCHAR(100) NOT NULL DEFAULT '',
+  email VARCHAR(100) NOT NULL DEFAULT '',
+  site VARCHAR(100) NOT NULL DEFAULT '',
+  cargo VARCHAR(100) NOT NULL DEFAULT '',
+  codigo_grupo INT NOT NULL DEFAULT 0,
+  observacao VARCHAR(255) NOT NULL DEFAULT ''
+);
+
+CREATE TABLE IF NOT EXISTS telefone (
+  codigo INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  codigo_contato INT NOT NULL,
+  numero VARCHAR(30) NOT NULL,
+  tipo INT NOT NULL,
+  ramal VARCHAR(20) NOT NULL DEFAULT ''
+);
+
+-- A tabela de uma base de contatos de origem (.mdf), que o migrador de contatos lê pela entrada
+-- SqlServer das configurações (aqui o banco lansaro_sqlserver).
+CREATE TABLE IF NOT EXISTS contatos (
+  nome VARCHAR(100),
+  fone1 VARCHAR(30),
+  fone2 VARCHAR(30),
+  fone3 VARCHAR(30),
+  fone4 VARCHAR(30),
+  email VARCHAR(100),
+  endereco VARCHAR(255),
+  observacao VARCHAR(255)
+);

@@ -196,10 +196,10 @@ Public Class ControladorDeTelaDeMigracaoDeBancoDeDados
                 UtilBarraDeProgressao.AtualizeBarraDeProgressao()
                 Ligacao = UtilArquivoWavLansaro.ObtenhaObjetoLigacaoPeloNomeDoArquivo(Arquivo.FullName)
                 If Ligacao IsNot Nothing Then
-                    ' Removes the origin path plus a backslash from the stored name. The remaining
+                    ' Removes the origin path plus a path separator from the stored name. The remaining
                     ' relative name is used both for the destination path and for the duplicate
                     ' check. The replacement is case-sensitive.
-                    Ligacao.NomeDoArquivo = Trim(Ligacao.NomeDoArquivo.Replace(_Tela.CaminhoDeOrigem & "\", ""))
+                    Ligacao.NomeDoArquivo = Trim(Ligacao.NomeDoArquivo.Replace(_Tela.CaminhoDeOrigem & Path.DirectorySeparatorChar, ""))
                     RenomeieCopieArquivoParaDestino(Arquivo, Ligacao)
                     If Not ListaContemArquivo(LstArquivosComDadosNoBanco, Ligacao.NomeDoArquivo) Then
                         LstLigacao.Add(Ligacao)
@@ -255,7 +255,7 @@ Public Class ControladorDeTelaDeMigracaoDeBancoDeDados
                 End If
                 FileCopy(Arquivo.FullName, ArquivoLocal.FullName)
                 If UtilArquivoWavLansaro.ExisteArquivoWavDoArquivoMp3(Arquivo.FullName) Then
-                    FileCopy(Arquivo.FullName.Replace(".mp3", ".wav"), Path.Combine(_Tela.CaminhoDeDestino, ArquivoLocal.Name.Replace(".mp3", ".wav")))
+                    FileCopy(Arquivo.FullName.Replace(".mp3", ".wav"), Path.Combine(_Tela.CaminhoDeDestino, ArquivoLocal.FullName.Replace(".mp3", ".wav")))
                 End If
             ElseIf Arquivo.Name.Contains(".wav") Then
                 Dim ArquivoLocal As New FileInfo(Path.Combine(_Tela.CaminhoDeDestino, Ligacao.NomeDoArquivo))
@@ -269,7 +269,7 @@ Public Class ControladorDeTelaDeMigracaoDeBancoDeDados
                 End If
                 FileCopy(Arquivo.FullName, ArquivoLocal.FullName)
                 If UtilArquivoWavLansaro.ArquivoJaFoiConvertidoParaMp3(Arquivo.FullName) Then
-                    FileCopy(Arquivo.FullName.Replace(".wav", ".mp3"), Path.Combine(_Tela.CaminhoDeDestino, ArquivoLocal.Name.Replace(".wav", ".mp3")))
+                    FileCopy(Arquivo.FullName.Replace(".wav", ".mp3"), Path.Combine(_Tela.CaminhoDeDestino, ArquivoLocal.FullName.Replace(".wav", ".mp3")))
                 End If
             End If
         Catch ex As Exception

@@ -37,8 +37,24 @@ Namespace Utilidades
                                Inicio, Inicio, 0, True, False, Arquivo, 0, "", "")
         End Function
 
+        ''' <summary>
+        ''' A ligação de uma gravação com o nome antigo, yyyyMMddHHmmss_CANAL.ext ou
+        ''' yyyyMMddHHmmss_CANAL_BINA.ext (data e hora do início juntas, canal, bina), de uma linha do
+        ''' Gravador Multilinhas e sem serial; Nothing quando o nome não segue esse formato.
+        ''' NomeDoArquivo é o nome atual da gravação, relativo à pasta das gravações
+        ''' (yyyy_MM_dd/nome.ext); o código de ocorrência 150 marca a ligação trazida pelo migrador.
+        ''' </summary>
         Public Shared Function ObtenhaObjetoLigacaoNomeArquivoLansaroAntigo(ByVal Arquivo As String) As Ligacao
-            Throw New NotImplementedException()
+            Dim Nome As String = ObtenhaNomeSemPasta(Arquivo)
+            Dim Partes() As String = Path.GetFileNameWithoutExtension(Nome).Split("_"c)
+            Dim Inicio As Date
+            Dim Canal As Integer
+            If Partes.Length < 2 OrElse Partes.Length > 3 OrElse Not Date.TryParseExact(Partes(0), "yyyyMMddHHmmss", CultureInfo.InvariantCulture, DateTimeStyles.None, Inicio) _
+                OrElse Not Integer.TryParse(Partes(1), Canal) Then Return Nothing
+            Dim Ligacao As New Ligacao("", If(Partes.Length = 3, Partes(2), ""), Canal, TipoDeLigacao.Recebida, "", New List(Of Contato), "", "", ProdutosLansaro.GravadorMultiLinhas,
+                                       Inicio, Inicio, Inicio, Inicio, 150, True, False, "", 0, "", "")
+            Ligacao.NomeDoArquivo = Path.Combine(Inicio.ToString("yyyy_MM_dd"), ObtenhaNomeDoArquivo(Ligacao) & Path.GetExtension(Nome))
+            Return Ligacao
         End Function
 
         Public Shared Function ArquivoJaFoiConvertidoParaMp3(ByVal ArquivoWav As String) As Boolean
