@@ -43,7 +43,7 @@ Public Class MigracoesTests
     End Sub
 
     <Fact>
-    Public Sub MigraGravacoesComONomeAtualEContaComoJaCadastradasSoAsDeCodigo150()
+    Public Sub MigraGravacoesComONomeAtualUmaVezSo()
         Dim Origem As String = NovaPasta(), Destino As String = NovaPasta()
         Dim Dia As String = Directory.CreateDirectory(Path.Combine(Origem, "2016_02_03")).FullName
         File.WriteAllText(Path.Combine(Dia, "20160203_090000_703_2_T6-A_1144445555.wav"), "")
@@ -55,9 +55,8 @@ Public Class MigracoesTests
         Marque(Tela, "RdSqlServer", True)
         For Vez As Integer = 1 To 2
             Assert.Contains("Processo de Migração finalizado com Sucesso.", String.Join("", Clique(Tela, "btoMigrar")))
-            ' O nome atual não traz código de ocorrência (0): a ligação não conta como já cadastrada
-            ' e cada execução a cadastra de novo.
-            Assert.Equal(Enumerable.Repeat("2016_02_03/20160203_090000_703_2_T6-A_1144445555.wav 0 T6-A", Vez).ToArray(),
+            ' Cadastrada com o código 150, a ligação conta como já cadastrada na segunda vez.
+            Assert.Equal({"2016_02_03/20160203_090000_703_2_T6-A_1144445555.wav 150 T6-A"},
                          Consulte(TipoDeBancoDeDados.SqlServer, "SELECT CONCAT(nome_arquivo, ' ', codigo_ocorrencia, ' ', serial_hardware) FROM ligacao_total" & MinhasLigacoes))
         Next
         Assert.Equal({"20160203_090000_703_2_T6-A_1144445555.wav"}, Directory.GetFiles(Path.Combine(Destino, "2016_02_03")).Select(Function(F) Path.GetFileName(F)).ToArray())

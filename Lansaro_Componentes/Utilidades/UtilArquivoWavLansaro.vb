@@ -24,8 +24,9 @@ Namespace Utilidades
         End Function
 
         ''' <summary>
-        ''' A ligação que o nome do arquivo descreve (NomeDoArquivo é o texto recebido); Nothing quando
-        ''' o nome não segue a convenção.
+        ''' A ligação que o nome do arquivo descreve (NomeDoArquivo é o texto recebido), com o código de
+        ''' ocorrência 150 das ligações cadastradas a partir dos arquivos; Nothing quando o nome não
+        ''' segue a convenção.
         ''' </summary>
         Public Shared Function ObtenhaObjetoLigacaoPeloNomeDoArquivo(ByVal Arquivo As String) As Ligacao
             Dim Partes() As String = Path.GetFileNameWithoutExtension(ObtenhaNomeSemPasta(Arquivo)).Split("_"c)
@@ -34,7 +35,7 @@ Namespace Utilidades
             If Partes.Length <> 6 OrElse Not Date.TryParseExact(Partes(0) & Partes(1), "yyyyMMddHHmmss", CultureInfo.InvariantCulture, DateTimeStyles.None, Inicio) _
                 OrElse Not Integer.TryParse(Partes(2), Canal) OrElse Not Integer.TryParse(Partes(3), Produto) Then Return Nothing
             Return New Ligacao("", Partes(5), Canal, TipoDeLigacao.Recebida, "", New List(Of Contato), "", Partes(4), CType(Produto, ProdutosLansaro), Inicio, Inicio,
-                               Inicio, Inicio, 0, True, False, Arquivo, 0, "", "")
+                               Inicio, Inicio, 150, True, False, Arquivo, 0, "", "")
         End Function
 
         ''' <summary>
