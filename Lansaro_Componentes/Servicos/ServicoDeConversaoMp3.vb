@@ -1,5 +1,3 @@
-Imports System.Diagnostics
-
 Namespace Servicos
 
     Public Class ServicoDeConversaoMp3
