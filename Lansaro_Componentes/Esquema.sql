@@ -61,6 +61,97 @@ CREATE TABLE IF NOT EXISTS ligacao_em_andamento (
 INSERT IGNORE INTO configuracao_gravacao VALUES (1, '/var/lib/lansaro/gravacoes', 2, 0, 0, 60);
 INSERT IGNORE INTO configuracao_multilinhas VALUES (1, 7010);
 
+-- Canais de gravação ativos ou inativos (ServicoDeCanal); um canal sem registro conta como ativo.
+CREATE TABLE IF NOT EXISTS canal (
+  numero_canal INT NOT NULL PRIMARY KEY,
+  codigo_usuario INT NOT NULL DEFAULT 0,
+  descricao VARCHAR(100) NOT NULL DEFAULT '',
+  esta_ativo TINYINT(1) NOT NULL DEFAULT 1,
+  observacao VARCHAR(255) NOT NULL DEFAULT ''
+);
+
+-- Produtos do configurador (ServicoDeProdutoLansaro): um bloco por produto na janela principal.
+CREATE TABLE IF NOT EXISTS produto_lansaro (
+  produto INT NOT NULL PRIMARY KEY,
+  descricao VARCHAR(100) NOT NULL,
+  esta_instalado TINYINT(1) NOT NULL DEFAULT 0
+);
+
+INSERT IGNORE INTO produto_lansaro (produto, descricao, esta_instalado) VALUES
+  (10, 'Rastreio USB', 1), (11, 'Rastreio IP', 0), (12, 'Rastreio E1', 0), (13, 'Voip', 0);
+
+-- Usuários dos canais (ServicoDeUsuarioDeCanal).
+CREATE TABLE IF NOT EXISTS usuario_canal (
+  codigo INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  numero_canal INT NOT NULL,
+  nome VARCHAR(100) NOT NULL,
+  ramal VARCHAR(20) NOT NULL DEFAULT '',
+  email VARCHAR(100) NOT NULL DEFAULT '',
+  telefone VARCHAR(30) NOT NULL DEFAULT '',
+  celular VARCHAR(30) NOT NULL DEFAULT '',
+  departamento VARCHAR(100) NOT NULL DEFAULT '',
+  cargo VARCHAR(100) NOT NULL DEFAULT '',
+  login VARCHAR(50) NOT NULL DEFAULT '',
+  observacao VARCHAR(255) NOT NULL DEFAULT ''
+);
+
+-- Executáveis da gravação monitorados (ServicoDeGerenciadorDeServicos).
+CREATE TABLE IF NOT EXISTS arquivo_exe_monitoramento (
+  nome_arquivo VARCHAR(255) NOT NULL PRIMARY KEY
+);
+
+-- Ocorrências dos gravadores por produto (1 Monolinha USB, 2 Multilinhas, 5 Liner); o código de
+-- cada ocorrência tem o sentido do seu produto (ObjetosDeNegocio.Ocorrencia).
+CREATE TABLE IF NOT EXISTS ocorrencia (
+  codigo INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  codigo_ocorrencia INT NOT NULL,
+  produto INT NOT NULL,
+  serial_hardware VARCHAR(50) NOT NULL DEFAULT '',
+  data_ocorrencia DATETIME NOT NULL,
+  hora_ocorrencia DATETIME NOT NULL,
+  numero_canal INT NOT NULL DEFAULT 0
+);
+
+-- Contatos do sistema (ServicoDeContato) e seus telefones (codigo_contato: o contato dono).
+CREATE TABLE IF NOT EXISTS contato (
+  codigo INT NOT NULL PRIMARY KEY,
+  codigo_usuario INT NOT NULL DEFAULT 0,
+  nome VARCHAR(100) NOT NULL,
+  empresa VARCHAR(100) NOT NULL DEFAULT '',
+  endereco VARCHAR(255) NOT NULL DEFAULT '',
+  bairro VARCHAR(100) NOT NULL DEFAULT '',
+  cidade VARCHAR(100) NOT NULL DEFAULT '',
+  estado VARCHAR(50) NOT NULL DEFAULT '',
+  cep VARCHAR(20) NOT NULL DEFAULT '',
+  complemento VARCHAR(100) NOT NULL DEFAULT '',
+  email VARCHAR(100) NOT NULL DEFAULT '',
+  site VARCHAR(100) NOT NULL DEFAULT '',
+  cargo VARCHAR(100) NOT NULL DEFAULT '',
+  codigo_grupo INT NOT NULL DEFAULT 0,
+  observacao VARCHAR(255) NOT NULL DEFAULT ''
+);
+
+CREATE TABLE IF NOT EXISTS telefone (
+  codigo INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  codigo_contato INT NOT NULL,
+  numero VARCHAR(30) NOT NULL,
+  tipo INT NOT NULL,
+  ramal VARCHAR(20) NOT NULL DEFAULT ''
+);
+
+-- A tabela de uma base de contatos de origem (.mdf), que o migrador de contatos lê pela entrada
+-- SqlServer das configurações (aqui o banco lansaro_sqlserver).
+CREATE TABLE IF NOT EXISTS contatos (
+  nome VARCHAR(100),
+  fone1 VARCHAR(30),
+  fone2 VARCHAR(30),
+  fone3 VARCHAR(30),
+  fone4 VARCHAR(30),
+  email VARCHAR(100),
+  endereco VARCHAR(255),
+  observacao VARCHAR(255)
+);
+
 -- Gravações deletadas (o nome como em ligacao_mes, relativo à pasta das gravações).
 CREATE TABLE IF NOT EXISTS ligacao_deletada (
   codigo INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
