@@ -37,16 +37,24 @@ Public Class ConsultasTests
     End Sub
 
     ''' <summary>
+    ''' As ligações deste teste, também as que uma migração levou para ligacao_total.
+    ''' </summary>
+    Private Shared Sub ApagueLigacoes()
+        ExecuteNoBanco("DELETE FROM ligacao_mes WHERE serial_hardware LIKE 'T3-%'")
+        ExecuteNoBanco("DELETE FROM ligacao_total WHERE serial_hardware LIKE 'T3-%'")
+    End Sub
+
+    ''' <summary>
     ''' Ligações do produto com os códigos 0 a 7; com todos os tipos marcados vêm os códigos que a tela
     ''' conhece, e cada tipo sozinho traz só o seu código.
     ''' </summary>
     <Theory>
-    <InlineData("GravadorMultilinhasToolStripMenuItem", 2, "chkPercaConexaoGravador=2,chkFechamentoSoftwareGravacao=4,chkDesconexaoLinhaTelefonica=5,chkErroSistema=6,chkEstouroTempoMaximo=7")>
-    <InlineData("GravadorLinerToolStripMenuItem", 5, "chkFechamentoSoftwareGravacao=2,chkEncerramentoSoftwareGravacaoExcessao=3,chkPerdaConexaoRede=4,chkPerdaConexaoCentral=5,chkInterrupcaoRecebimentoPacotes=6,chkEstouroTempoMaximo=7")>
-    <InlineData("GravadorMonolinhaToolStripMenuItem", 1, "chkPercaConexaoGravador=1,chkEstouroTempoMaximo=4,chkFechamentoSoftwareGravacao=6")>
-    Public Sub GravacoesComOcorrenciasDosTiposMarcados(ByVal Menu As String, ByVal Produto As Integer, ByVal Tipos As String)
+    <InlineData("GravadorMultilinhasToolStripMenuItem", 2, "Gravador Multilinhas|Perca de Conexão com o Gravador.", "chkPercaConexaoGravador=2,chkFechamentoSoftwareGravacao=4,chkDesconexaoLinhaTelefonica=5,chkErroSistema=6,chkEstouroTempoMaximo=7")>
+    <InlineData("GravadorLinerToolStripMenuItem", 5, "Gravador Liner|Fechamento do Software de Gravação.", "chkFechamentoSoftwareGravacao=2,chkEncerramentoSoftwareGravacaoExcessao=3,chkPerdaConexaoRede=4,chkPerdaConexaoCentral=5,chkInterrupcaoRecebimentoPacotes=6,chkEstouroTempoMaximo=7")>
+    <InlineData("GravadorMonolinhaToolStripMenuItem", 1, "Gravador Monolinha USB|Perca de Conexão com o Gravador.", "chkPercaConexaoGravador=1,chkEstouroTempoMaximo=4,chkFechamentoSoftwareGravacao=6")>
+    Public Sub GravacoesComOcorrenciasDosTiposMarcados(ByVal Menu As String, ByVal Produto As Integer, ByVal ProdutoEOcorrencia As String, ByVal Tipos As String)
         Dim Caixas As Dictionary(Of String, Integer) = Tipos.Split(","c).ToDictionary(Function(T) T.Split("="c)(0), Function(T) CInt(T.Split("="c)(1)))
-        ExecuteNoBanco("DELETE FROM ligacao_mes WHERE serial_hardware LIKE 'T3-%'")
+        ApagueLigacoes()
         For Codigo As Integer = 0 To 7
             ExecuteNoBanco("INSERT INTO ligacao_mes (numero_bina, numero_canal, tipo_ligacao, serial_hardware, software_gerador, data_inicio, data_fim, codigo_ocorrencia, nome_arquivo) " &
                            "VALUES (@p0, @p1, 1, @p2, @p3, @p4, @p4, @p5, @p6)", Bina, 940 + Codigo, "T3-" & Codigo, Produto, New Date(2018, 3, 5, 10, 11, Codigo), Codigo,
@@ -62,10 +70,8 @@ Public Class ConsultasTests
             Assert.Equal(Caixas.Values.OrderBy(Function(C) C).Select(Function(C) (940 + C).ToString()), Grade.Select(Function(L) L.Split("|"c)(0)))
             Dim Primeira() As String = Grade(0).Split("|"c)
             Dim Codigo1 As Integer = Caixas.Values.Min()
-            Dim Ligacao As New Lansaro_Componentes.ObjetosDeNegocio.Ligacao("", Bina, 0, TipoDeLigacao.Recebida, "", Nothing, "", "", CType(Produto, ProdutosLansaro),
-                                                                          Nothing, Nothing, Nothing, Nothing, Codigo1, True, False, "", 0, "", "")
             Assert.Equal({(940 + Codigo1).ToString(), "05/03/2018 10:11:0" & Codigo1, "05/03/2018 10:11:0" & Codigo1, Bina, "T3-" & Codigo1,
-                          Ligacao.DescricaoSoftwareGerador, Ligacao.DescricaoOcorrencia,
+                          ProdutoEOcorrencia.Split("|"c)(0), ProdutoEOcorrencia.Split("|"c)(1),
                           String.Format("2018_03_05/20180305_10110{0}_94{0}_{1}_T3-{0}_{2}.wav", Codigo1, Produto, Bina)}, Primeira)
             For Each Sozinha As String In Caixas.Keys
                 For Each Caixa As String In Caixas.Keys
@@ -75,7 +81,7 @@ Public Class ConsultasTests
                 Assert.Equal({(940 + Caixas(Sozinha)).ToString()}, Textos(Tela, "GrdAudio").Select(Function(L) L.Split("|"c)(0)))
             Next
         Finally
-            ExecuteNoBanco("DELETE FROM ligacao_mes WHERE serial_hardware LIKE 'T3-%'")
+            ApagueLigacoes()
         End Try
     End Sub
 
