@@ -60,3 +60,27 @@ CREATE TABLE IF NOT EXISTS ligacao_em_andamento (
 -- Configuração inicial desta máquina (o configurador a altera).
 INSERT IGNORE INTO configuracao_gravacao VALUES (1, '/var/lib/lansaro/gravacoes', 2, 0, 0, 60);
 INSERT IGNORE INTO configuracao_multilinhas VALUES (1, 7010);
+
+-- Estado da conexão de cada placa do gravador multilinhas.
+CREATE TABLE IF NOT EXISTS conexao_hardware (
+  serial_hardware VARCHAR(50) NOT NULL PRIMARY KEY,
+  esta_conectado TINYINT NOT NULL,
+  data DATETIME NOT NULL
+);
+
+-- Notificações do gravador (placa perdida, linha desconectada).
+CREATE TABLE IF NOT EXISTS notificacao (
+  codigo INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  produto INT NOT NULL,
+  numero_canal INT NOT NULL,
+  serial_hardware VARCHAR(50) NOT NULL,
+  mensagem VARCHAR(255) NOT NULL,
+  data DATETIME NOT NULL
+);
+
+-- Pedidos de escuta em tempo real: o gravador envia o áudio do canal por UDP a ip_solicitante:porta.
+CREATE TABLE IF NOT EXISTS escuta_tempo_real (
+  numero_canal INT NOT NULL,
+  ip_solicitante VARCHAR(50) NOT NULL,
+  porta INT NOT NULL
+);
