@@ -98,6 +98,8 @@ CREATE TABLE IF NOT EXISTS usuario_canal (
 -- Executáveis da gravação monitorados (ServicoDeGerenciadorDeServicos).
 CREATE TABLE IF NOT EXISTS arquivo_exe_monitoramento (
   nome_arquivo VARCHAR(255) NOT NULL PRIMARY KEY
+);
+
 -- Estado da conexão de cada placa do gravador multilinhas.
 CREATE TABLE IF NOT EXISTS conexao_hardware (
   serial_hardware VARCHAR(50) NOT NULL PRIMARY KEY,
