@@ -136,7 +136,7 @@ Public Class GerenteDeGravacao
                     End If
 
                 Case 11 'Stop
-                    TrateStop(Buffer, Canal, False, Buffer(21).Equals(OcorrenciasLansaroMultilinhas.FioTelefoneDesconectado), False)
+                    TrateStop(Buffer, Canal, False, CInt(Buffer(21)).Equals(OcorrenciasLansaroMultilinhas.FioTelefoneDesconectado), False)
 
                 Case 12, 13
 
@@ -618,7 +618,7 @@ Public Class GerenteDeGravacao
             TempoDecorrido = DateDiff(DateInterval.Minute, InicioDaLigacao, Now())
             Return TempoDecorrido >= _ConfiguracaoGravacao.TempoDuracaoMaximaGravacao
         Else
-            Return True
+            Return False
         End If
     End Function
 
