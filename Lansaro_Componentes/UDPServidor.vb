@@ -57,7 +57,6 @@ Public Class UDPServidor
                 If Udp.Client Is Nothing Then Exit Do
                 Continue Do
             End Try
-            If Buffer.Length < 2 Then Continue Do
             SyncLock _Trava
                 If Buffer(0) = PACOTE_DE_PRESENCA Then RegistrePresenca(Utilidades.UtilBuffer.ObtenhaSerial(Buffer))
                 RaiseEvent RecebaBuffer(Buffer, Buffer.Length, Origem.Address.ToString())

@@ -11,7 +11,8 @@ Imports NAudio.Wave
 ''' <summary>
 ''' Os trabalhos do gravador multilinhas pelo GerenteDeGravacao, na ordem em que o início do serviço
 ''' o usa (InicieGravacaoMultiLinhas ... GereOcorrenciaFinalizacaoSoftwareGravacao), com os pacotes
-''' da placa enviados pelo loopback. Dados dos testes: canais 241 a 256 (o pacote leva o canal num byte), seriais T7-..., hoje.
+''' da placa enviados pelo loopback. Dados dos testes: canais 241 a 256 (o pacote leva o canal num
+''' byte), seriais T7-..., hoje.
 ''' </summary>
 Public Class GerenteDeGravacaoTests
     Implements IDisposable
@@ -20,7 +21,7 @@ Public Class GerenteDeGravacaoTests
     Private ReadOnly _Pasta As String = Path.Combine(Path.GetTempPath(), "t7_" & Guid.NewGuid().ToString("N"))
     Private ReadOnly _Porta As Integer = PortaLivre()
     Private ReadOnly _Placa As New UdpClient()
-    Private ReadOnly _Integracao As New UdpClient(CInt(ServicoDeConfiguracaoDeIntegracao().Attribute("Porta").Value))
+    Private ReadOnly _Integracao As New UdpClient(CInt(ConfiguracaoDaIntegracao().Attribute("Porta").Value))
     Private ReadOnly _Mensagens As New List(Of String)
     Private _Gerente As GerenteDeGravacao
 
@@ -46,7 +47,11 @@ Public Class GerenteDeGravacaoTests
         Configure(False, 0, 60)
         Dim Servico As Process = Process.Start(New ProcessStartInfo("mono", """" & Path.Combine(Path.GetDirectoryName(GetType(GerenteDeGravacao).Assembly.Location), "TalreNo.exe") & """") With {
                                                    .UseShellExecute = False, .RedirectStandardInput = True})
-        Espere(Function() PortaEmUso(_Porta) AndAlso Ocorrencias(3, "", 0) = 1, 15000)
+        Espere(Function()
+                   Envie(Presenca("T7-I"))
+                   Return Valor("SELECT esta_conectado FROM conexao_hardware WHERE serial_hardware = @p0", "T7-I") = "1"
+               End Function, 15000)
+        Assert.Equal(1, Ocorrencias(3, "", 0))
         Servico.StandardInput.Close()
         Assert.True(Servico.WaitForExit(10000))
         Assert.Equal(1, Ocorrencias(4, "", 0))
@@ -287,8 +292,12 @@ Public Class GerenteDeGravacaoTests
         Return _Mensagens.Contains(Mensagem)
     End Function
 
+    ''' <summary>
+    ''' Quantas ocorrências do gravador multilinhas com esse código, serial e canal desde o início do teste.
+    ''' </summary>
     Private Function Ocorrencias(ByVal Codigo As Integer, ByVal Serial As String, ByVal Canal As Integer) As Integer
-        Throw New NotImplementedException()
+        Return CInt(Valor("SELECT COUNT(*) FROM ocorrencia WHERE produto = 2 AND codigo_ocorrencia = @p0 AND serial_hardware = @p1 AND numero_canal = @p2 AND data_ocorrencia >= @p3",
+                          Codigo, Serial, Canal, _Inicio))
     End Function
 
     ''' <summary>
@@ -312,17 +321,7 @@ Public Class GerenteDeGravacaoTests
         End Using
     End Function
 
-    Private Shared Function PortaEmUso(ByVal Porta As Integer) As Boolean
-        Try
-            Using Udp As New UdpClient(Porta)
-            End Using
-            Return False
-        Catch ex As SocketException
-            Return True
-        End Try
-    End Function
-
-    Private Shared Function ServicoDeConfiguracaoDeIntegracao() As Xml.Linq.XElement
+    Private Shared Function ConfiguracaoDaIntegracao() As Xml.Linq.XElement
         Return Servicos.ServicoDeConfiguracaoBancoDeDados.ObtenhaConfiguracoes().Element("Integracao")
     End Function
 
@@ -352,6 +351,7 @@ Public Class GerenteDeGravacaoTests
         Banco("DELETE FROM canal WHERE numero_canal BETWEEN 241 AND 256")
         Banco("DELETE FROM conexao_hardware WHERE serial_hardware LIKE 'T7-%'")
         Banco("DELETE FROM notificacao WHERE serial_hardware LIKE 'T7-%'")
+        Banco("DELETE FROM ocorrencia WHERE produto = 2 AND (serial_hardware LIKE 'T7-%' OR (serial_hardware = '' AND codigo_ocorrencia IN (3, 4) AND data_ocorrencia >= @p0))", _Inicio)
     End Sub
 
 End Class
