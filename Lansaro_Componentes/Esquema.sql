@@ -152,6 +152,30 @@ CREATE TABLE IF NOT EXISTS contatos (
   observacao VARCHAR(255)
 );
 
+-- Estado da conexão de cada placa do gravador multilinhas.
+CREATE TABLE IF NOT EXISTS conexao_hardware (
+  serial_hardware VARCHAR(50) NOT NULL PRIMARY KEY,
+  esta_conectado TINYINT NOT NULL,
+  data DATETIME NOT NULL
+);
+
+-- Notificações do gravador (placa perdida, linha desconectada).
+CREATE TABLE IF NOT EXISTS notificacao (
+  codigo INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
+  produto INT NOT NULL,
+  numero_canal INT NOT NULL,
+  serial_hardware VARCHAR(50) NOT NULL,
+  mensagem VARCHAR(255) NOT NULL,
+  data DATETIME NOT NULL
+);
+
+-- Pedidos de escuta em tempo real: o gravador envia o áudio do canal por UDP a ip_solicitante:porta.
+CREATE TABLE IF NOT EXISTS escuta_tempo_real (
+  numero_canal INT NOT NULL,
+  ip_solicitante VARCHAR(50) NOT NULL,
+  porta INT NOT NULL
+);
+
 -- Gravações deletadas (o nome como em ligacao_mes, relativo à pasta das gravações).
 CREATE TABLE IF NOT EXISTS ligacao_deletada (
   codigo INT NOT NULL AUTO_INCREMENT PRIMARY KEY,
