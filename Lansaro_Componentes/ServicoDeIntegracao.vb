@@ -1,5 +1,4 @@
 Imports System.Net.Sockets
-Imports System.Xml.Linq
 
 ''' <summary>
 ''' Mensagens UDP ao parceiro de integração cujo endereço e porta estão no elemento Integracao do

@@ -1,4 +1,3 @@
-Imports System.Xml.Linq
 Imports Lansaro_Componentes.Enumeradores
 
 Namespace Servicos
