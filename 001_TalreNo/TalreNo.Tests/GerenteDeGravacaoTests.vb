@@ -38,6 +38,7 @@ Public Class GerenteDeGravacaoTests
             _Integracao.Close()
             Limpe()
             Banco("UPDATE configuracao_multilinhas SET porta_udp = 7010 WHERE codigo = 1")
+            Banco("UPDATE configuracao_gravacao SET caminho_arquivo_audio = '/var/lib/lansaro/gravacoes', formato_gravacao = 2, grava_24h = 0, duracao_minima = 0, duracao_maxima = 60 WHERE codigo = 1")
             If Directory.Exists(_Pasta) Then Directory.Delete(_Pasta, True)
         End Try
     End Sub

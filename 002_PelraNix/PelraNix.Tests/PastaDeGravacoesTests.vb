@@ -20,6 +20,7 @@ Public Class PastaDeGravacoesTests
     Public Sub Dispose() Implements IDisposable.Dispose
         ExecuteNoBanco("DELETE FROM ligacao_mes WHERE serial_hardware LIKE 'T5-%'")
         ExecuteNoBanco("DELETE FROM ligacao_em_andamento WHERE numero_canal BETWEEN 951 AND 999")
+        ExecuteNoBanco("UPDATE configuracao_gravacao SET caminho_arquivo_audio = '/var/lib/lansaro/gravacoes', formato_gravacao = 2, grava_24h = 0, duracao_minima = 0, duracao_maxima = 60 WHERE codigo = 1")
         Directory.Delete(Pasta, True)
     End Sub
 
