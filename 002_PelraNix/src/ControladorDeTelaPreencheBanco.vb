@@ -36,27 +36,14 @@ Public Class ControladorDeTelaPreencheBanco
 
             Dim Servico As New ServicoDeLigacao
             Dim Enviadas As New List(Of Ligacao)
-            Dim NoBanco As New HashSet(Of String)(ObtenhaLigacoesDoBanco.Select(Function(L) ObtenhaNomeDaGravacao(L.NomeDoArquivo)), StringComparer.OrdinalIgnoreCase)
-            Dim DirectoryInfo As DirectoryInfo = Nothing
-            Dim Ligacao As Ligacao = Nothing
+            Dim NoBanco As New HashSet(Of String)(UtilPastaDeGravacoes.ObtenhaLigacoesDoBanco(_Tela.DataDeInicio.Value, _Tela.DataDeFim.Value).Select(Function(L) UtilPastaDeGravacoes.ObtenhaNomeDaGravacao(L.NomeDoArquivo)), StringComparer.OrdinalIgnoreCase)
+            Dim Caminho As String = _Tela.ConfiguracaoDeGravacao.CaminhoArquivoDeAudio
 
-            For i As Integer = _Tela.DataDeInicio.Value.ToString("yyyyMMdd") To _Tela.DataDeFim.Value.ToString("yyyyMMdd")
-                Call UtilBarraDeProgressao.AtualizeBarraDeProgressao()
-                DirectoryInfo = New DirectoryInfo(Path.Combine(_Tela.ConfiguracaoDeGravacao.CaminhoArquivoDeAudio, UtilData.ObtenhaData(i).ToString("yyyy_MM_dd")))
-                If DirectoryInfo.Exists Then
-                    ' As gravações são os .wav, e os .mp3 cujo .wav já foi excluído.
-                    For Each Arquivo As FileInfo In DirectoryInfo.GetFiles("*.wav").Concat(DirectoryInfo.GetFiles("*.mp3"))
-                        Call UtilBarraDeProgressao.AtualizeBarraDeProgressao()
-                        Ligacao = UtilArquivoWavLansaro.ObtenhaObjetoLigacaoPeloNomeDoArquivo(Arquivo.FullName)
-                        If Ligacao Is Nothing OrElse Not NoBanco.Add(ObtenhaNomeDaGravacao(Arquivo.Name)) Then
-                            Continue For
-                        End If
-                        ' O banco guarda o nome relativo à pasta das gravações (yyyy_MM_dd/nome).
-                        Ligacao.NomeDoArquivo = Path.Combine(DirectoryInfo.Name, Arquivo.Name)
-                        Ligacao.ConverteuMp3 = UtilArquivoWavLansaro.ArquivoJaFoiConvertidoParaMp3(Arquivo.FullName)
-                        Servico.CadastreLigacao(0, Ligacao, "")
-                        Enviadas.Add(Ligacao)
-                    Next
+            For Each Ligacao As Ligacao In UtilPastaDeGravacoes.ObtenhaLigacoesDaPasta(Caminho, _Tela.DataDeInicio.Value, _Tela.DataDeFim.Value)
+                If NoBanco.Add(UtilPastaDeGravacoes.ObtenhaNomeDaGravacao(Ligacao.NomeDoArquivo)) Then
+                    Ligacao.ConverteuMp3 = UtilArquivoWavLansaro.ArquivoJaFoiConvertidoParaMp3(Path.Combine(Caminho, Ligacao.NomeDoArquivo))
+                    Servico.CadastreLigacao(0, Ligacao, "")
+                    Enviadas.Add(Ligacao)
                 End If
             Next
 
@@ -72,18 +59,6 @@ Public Class ControladorDeTelaPreencheBanco
     End Sub
 
 #Region "Métodos Privados"
-
-    ''' <summary>
-    ''' O nome da gravação sem pasta nem extensão: o .wav e o .mp3 de uma gravação têm o mesmo.
-    ''' </summary>
-    Private Function ObtenhaNomeDaGravacao(NomeDoArquivo As String) As String
-        Return Path.GetFileNameWithoutExtension(UtilArquivoWavLansaro.ObtenhaNomeSemPasta(NomeDoArquivo))
-    End Function
-
-    Private Function ObtenhaLigacoesDoBanco() As List(Of Ligacao)
-        Dim Servico As New ServicoDePesquisaDeLigacao
-        Return Servico.ObtenhaListaLigacoes(0, New DadosPesquisaDeLigacao(False, False, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, False, "", "", _Tela.DataDeInicio.Value, _Tela.DataDeFim.Value, False), False, "")
-    End Function
 
     Private Function Telaok() As Boolean
         If Not _Tela.DataDeInicio.HasValue Then

@@ -51,47 +51,16 @@ Public Class ControladorDeTelaVerificacaoPastaBanco
     ''' maiúsculas) não está em Outra.
     ''' </summary>
     Private Function ObtenhaDiferenca(Lista As List(Of Ligacao), Outra As List(Of Ligacao)) As List(Of Ligacao)
-        Dim Nomes As New HashSet(Of String)(Outra.Select(Function(L) ObtenhaNomeDaGravacao(L.NomeDoArquivo)), StringComparer.OrdinalIgnoreCase)
-        Return Lista.Where(Function(L) Not Nomes.Contains(ObtenhaNomeDaGravacao(L.NomeDoArquivo))).ToList()
+        Dim Nomes As New HashSet(Of String)(Outra.Select(Function(L) UtilPastaDeGravacoes.ObtenhaNomeDaGravacao(L.NomeDoArquivo)), StringComparer.OrdinalIgnoreCase)
+        Return Lista.Where(Function(L) Not Nomes.Contains(UtilPastaDeGravacoes.ObtenhaNomeDaGravacao(L.NomeDoArquivo))).ToList()
     End Function
 
-    Private Function ObtenhaNomeDaGravacao(NomeDoArquivo As String) As String
-        Return Path.GetFileNameWithoutExtension(UtilArquivoWavLansaro.ObtenhaNomeSemPasta(NomeDoArquivo))
-    End Function
-
-    ''' <summary>
-    ''' As gravações (.wav, e .mp3 cujo .wav já foi excluído) das pastas yyyy_MM_dd do intervalo,
-    ''' com NomeDoArquivo relativo à pasta das gravações, como no banco.
-    ''' </summary>
     Private Function ObtenhaLigacoesDaPasta() As List(Of Ligacao)
-        Dim ListaDeLigacoes As New List(Of Ligacao)
-        Dim DirectoryInfo As DirectoryInfo = Nothing
-        Dim Ligacao As Ligacao = Nothing
-
-        For i As Integer = _Tela.DataDeInicio.Value.ToString("yyyyMMdd") To _Tela.DataDeFim.Value.ToString("yyyyMMdd")
-            Call UtilBarraDeProgressao.AtualizeBarraDeProgressao()
-            DirectoryInfo = New DirectoryInfo(Path.Combine(ObtenhaDiretorioAudio, UtilData.ObtenhaData(i).ToString("yyyy_MM_dd")))
-            If DirectoryInfo.Exists Then
-                For Each Arquivo As FileInfo In DirectoryInfo.GetFiles("*.wav").Concat(DirectoryInfo.GetFiles("*.mp3"))
-                    If Arquivo.Extension.Equals(".mp3", StringComparison.OrdinalIgnoreCase) AndAlso UtilArquivoWavLansaro.ExisteArquivoWavDoArquivoMp3(Arquivo.FullName) Then
-                        Continue For
-                    End If
-                    ' Arquivos cujo nome não descreve uma ligação ficam de fora.
-                    Ligacao = UtilArquivoWavLansaro.ObtenhaObjetoLigacaoPeloNomeDoArquivo(Arquivo.FullName)
-                    If Not Ligacao Is Nothing Then
-                        Ligacao.NomeDoArquivo = Path.Combine(DirectoryInfo.Name, Arquivo.Name)
-                        ListaDeLigacoes.Add(Ligacao)
-                    End If
-                Next
-            End If
-        Next
-
-        Return ListaDeLigacoes
+        Return UtilPastaDeGravacoes.ObtenhaLigacoesDaPasta(ObtenhaDiretorioAudio(), _Tela.DataDeInicio.Value, _Tela.DataDeFim.Value)
     End Function
 
     Private Function ObtenhaLigacoesDoBanco() As List(Of Ligacao)
-        Dim Servico As New ServicoDePesquisaDeLigacao
-        Return Servico.ObtenhaListaLigacoes(0, New DadosPesquisaDeLigacao(False, False, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, False, "", "", _Tela.DataDeInicio.Value, _Tela.DataDeFim.Value, False), False, "")
+        Return UtilPastaDeGravacoes.ObtenhaLigacoesDoBanco(_Tela.DataDeInicio.Value, _Tela.DataDeFim.Value)
     End Function
 
     Private Function ObtenhaDiretorioAudio() As String
