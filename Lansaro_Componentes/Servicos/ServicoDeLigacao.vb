@@ -5,13 +5,18 @@ Namespace Servicos
     Public Class ServicoDeLigacao
 
         ''' <summary>
+        ''' As colunas de ligacao_mes e ligacao_total que uma ligação preenche (todas menos o código).
+        ''' </summary>
+        Friend Const COLUNAS_DA_LIGACAO As String = "codigo_usuario, numero_bina, numero_canal, tipo_ligacao, ramal, observacao, serial_hardware, software_gerador, " &
+                                                    "data_inicio, data_fim, codigo_ocorrencia, converteu_mp3, nome_arquivo, duracao, usuario_logado"
+
+        ''' <summary>
         ''' Grava a ligação na tabela do mês (ligacao_mes) do banco da string de conexão (vazia: o
         ''' banco padrão).
         ''' </summary>
         Public Sub CadastreLigacao(ByVal CodigoDoUsuario As Integer, ByVal Ligacao As Ligacao, ByVal StringDeConexao As String)
             Using Conexao As New ConexaoGenerica(StringDeConexao)
-                Conexao.ExecuteSql("INSERT INTO ligacao_mes (codigo_usuario, numero_bina, numero_canal, tipo_ligacao, ramal, observacao, serial_hardware, software_gerador, " &
-                                   "data_inicio, data_fim, codigo_ocorrencia, converteu_mp3, nome_arquivo, duracao, usuario_logado) " &
+                Conexao.ExecuteSql("INSERT INTO ligacao_mes (" & COLUNAS_DA_LIGACAO & ") " &
                                    "VALUES (@p0, @p1, @p2, @p3, @p4, @p5, @p6, @p7, @p8, @p9, @p10, @p11, @p12, @p13, @p14)",
                                    CodigoDoUsuario, Ligacao.NumeroDaBina, Ligacao.NumeroDoCanal, CInt(Ligacao.TipoLigacao), Ligacao.Ramal, Ligacao.Observacao,
                                    Ligacao.SerialDoHardware, CInt(Ligacao.SoftwareGerador), Ligacao.DataDeInicioLigacao.Date.Add(Ligacao.HoraInicioLigacao.TimeOfDay),

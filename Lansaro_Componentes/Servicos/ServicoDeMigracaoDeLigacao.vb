@@ -13,13 +13,11 @@ Namespace Servicos
         ''' conexão (vazia: o banco padrão). Em ligacao_total as linhas recebem novos códigos.
         ''' </summary>
         Public Sub EnvieDaTabelaMesParaTabelaTotalPreencheBanco(ByVal StringDeConexao As String)
-            Const Colunas As String = "codigo_usuario, numero_bina, numero_canal, tipo_ligacao, ramal, observacao, serial_hardware, software_gerador, " &
-                                      "data_inicio, data_fim, codigo_ocorrencia, converteu_mp3, nome_arquivo, duracao, usuario_logado"
             Using Conexao As New ConexaoGenerica(True, StringDeConexao, "", "")
                 Dim Cursor As LansaroDBCursor = Conexao.ExecuteSql("SELECT MAX(codigo) AS codigo FROM ligacao_mes")
                 Cursor.TemRegistro()
                 Dim UltimoCodigo As Integer = Cursor.ObtenhaInteiro("codigo")
-                Conexao.ExecuteSql("INSERT INTO ligacao_total (" & Colunas & ") SELECT " & Colunas & " FROM ligacao_mes WHERE codigo <= @p0", UltimoCodigo)
+                Conexao.ExecuteSql("INSERT INTO ligacao_total (" & ServicoDeLigacao.COLUNAS_DA_LIGACAO & ") SELECT " & ServicoDeLigacao.COLUNAS_DA_LIGACAO & " FROM ligacao_mes WHERE codigo <= @p0", UltimoCodigo)
                 Conexao.ExecuteSql("DELETE FROM ligacao_mes WHERE codigo <= @p0", UltimoCodigo)
             End Using
         End Sub
