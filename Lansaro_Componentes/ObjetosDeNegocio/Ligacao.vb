@@ -74,7 +74,7 @@ Namespace ObjetosDeNegocio
 
         Public ReadOnly Property DescricaoOcorrencia As String
             Get
-                Return New Ocorrencia(CodigoOcorrenciaDuranteGravacao, SoftwareGerador, "", DataDeInicioLigacao, HoraInicioLigacao, NumeroDoCanal).DescricaoOcorrencia
+                Return Ocorrencia.ObtenhaDescricao(SoftwareGerador, CodigoOcorrenciaDuranteGravacao)
             End Get
         End Property
 

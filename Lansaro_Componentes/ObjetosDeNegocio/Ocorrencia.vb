@@ -36,16 +36,20 @@ Namespace ObjetosDeNegocio
             End Get
         End Property
 
-        ''' <summary>
-        ''' O texto do código no produto da ocorrência; vazio para um código que o produto não tem.
-        ''' </summary>
         Public ReadOnly Property DescricaoOcorrencia As String
             Get
-                Dim Textos() As String = Nothing
-                If Not Descricoes.TryGetValue(Produto, Textos) OrElse CodigoOcorrencia < 0 OrElse CodigoOcorrencia >= Textos.Length Then Return ""
-                Return Textos(CodigoOcorrencia)
+                Return ObtenhaDescricao(Produto, CodigoOcorrencia)
             End Get
         End Property
+
+        ''' <summary>
+        ''' O texto do código no produto; vazio para um código que o produto não tem.
+        ''' </summary>
+        Public Shared Function ObtenhaDescricao(ByVal Produto As ProdutosLansaro, ByVal CodigoOcorrencia As Integer) As String
+            Dim Textos() As String = Nothing
+            If Not Descricoes.TryGetValue(Produto, Textos) OrElse CodigoOcorrencia < 0 OrElse CodigoOcorrencia >= Textos.Length Then Return ""
+            Return Textos(CodigoOcorrencia)
+        End Function
 
     End Class
 
