@@ -24,4 +24,26 @@ Public Class InicioTests
         Assert.True(Janela.IsDisposed)
     End Sub
 
+    ''' <summary>
+    ''' Entrar na data de início limpa as datas e deixa o cursor nela, sem levá-lo à data de fim e de
+    ''' volta (o que faria o GotFocus limpar de novo, sem fim).
+    ''' </summary>
+    <Fact>
+    Public Sub EntrarNaDataDeInicioLimpaAsDatasEOCursorFicaNela()
+        For Each Menu As String In {"MenuArquivosDeletados", "VerificarArquivosQueNãoForamConvertidosParaMp3ToolStripMenuItem",
+                                    "GravadorMultilinhasToolStripMenuItem", "ExcluirArquivosWavToolStripMenuItem", "ToolStripMenuItem1",
+                                    "ToolStripMenuItem3", "GravadorMonolinhaToolStripMenuItem", "OcorrênciasGravadorLinerToolStripMenuItem",
+                                    "MenuOcorrenciasMonolinhas", "MenuOcorrênciaMultilinhas", "MenuPreencheBanco"}
+            Dim Janela As Form = AbraPeloMenu(Of Form)(Menu)
+            Dim Inicio As Control = CType(Campo(Janela, "mskDtInicio"), Control)
+            Dim Fim As Control = CType(Campo(Janela, "mskDataFim"), Control)
+            Fim.Focus()
+            Fim.Text = "31/03/2018"
+            Inicio.Focus()
+            Application.DoEvents()
+            Assert.True(Inicio.Focused, Menu)
+            Assert.Equal("  /  /", Fim.Text)
+        Next
+    End Sub
+
 End Class

@@ -59,7 +59,7 @@ Public Class frmArquivosDeletados
     ''' </summary>
     Private Sub LimpaTela()
         grdArquivosDeletados.DataSource = Nothing
-        LimpaDatafim()
+        mskDataFim.Clear()
         LimpaDataInicio()
 
     End Sub

@@ -29,10 +29,10 @@ Public Class frmArquivosNaoConvertidosMp3
     End Sub
 
     ''' <summary>
-    ''' Clears the end date before the start date, so focus finishes on the start box.
+    ''' Only the start date takes focus, so focus finishes on the start box without leaving it.
     ''' </summary>
     Public Sub LimpaTela()
-        LimpaDatafim()
+        mskDataFim.Clear()
         LimpaDataInicio()
         grdArquivosNaoConvertidos.DataSource = Nothing
     End Sub

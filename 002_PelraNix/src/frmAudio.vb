@@ -86,8 +86,8 @@ Public Class frmAudio
 
     Sub LimpaTela()
         LimpaGrid()
-        LimpaDatafim()
-        ' The start date is cleared last so focus ends on it.
+        mskDataFim.Clear()
+        ' Only the start date takes focus, so focus ends on it without leaving it.
         LimpaDataInicio()
     End Sub
 

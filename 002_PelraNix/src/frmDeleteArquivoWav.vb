@@ -64,8 +64,8 @@ Public Class frmDeleteArquivoWav
     End Sub
 
     Private Sub LimpaTela()
-        ' The end date is cleared first and the start date last, so focus ends on the start box.
-        LimpaDatafim()
+        ' Only the start date takes focus, so focus ends on the start box without leaving it.
+        mskDataFim.Clear()
         LimpaDataInicio()
     End Sub
 

@@ -32,8 +32,8 @@ Public Class frmGravacaoBancoPasta
         LimpaTela()
     End Sub
     Private Sub LimpaTela()
-        ' The start date is cleared last so focus ends on it.
-        Me.LimpaDatafim()
+        ' Only the start date takes focus, so focus ends on it without leaving it.
+        Me.mskDataFim.Clear()
         Me.LimpaDataInicio()
         grdGravacoes.DataSource = Nothing
     End Sub

@@ -24,8 +24,8 @@ Public Class frmLigNaoFinalizada
         mskDataFim.Focus()
     End Sub
     Public Sub LimpaTela()
-        ' The end date is cleared first so that focus ends on the start date.
-        LimpaDatafim()
+        ' Only the start date takes focus, so that focus ends on it without leaving it.
+        mskDataFim.Clear()
         LimpaDataInicio()
         grdLigNaoFinalizada.DataSource = Nothing
     End Sub

@@ -82,12 +82,12 @@ Public Class frmOcorrenciaMonolinhaUSB
     End Sub
 
     ''' <summary>
-    ''' Each clear moves focus, so clearing the start date last leaves the cursor in it.
+    ''' Only the start date clear moves focus, so the cursor ends in it without leaving it.
     ''' </summary>
     Public Sub LimpaTela()
 
         LimpaGrid()
-        LimpaDatafim()
+        mskDataFim.Clear()
         LimpaDataInicio()
 
     End Sub

@@ -80,12 +80,12 @@ Public Class frmOcorrenciasLiner
     End Sub
 
     ''' <summary>
-    ''' Clears end date before start date so focus ends on the start date field. Also empties the
+    ''' Only the start date takes focus, so focus ends on the start date field. Also empties the
     ''' grid and the chart, so a type change never leaves stale results on screen.
     ''' </summary>
     Private Sub LimpaTela()
 
-        LimpaDatafim()
+        mskDataFim.Clear()
 
         LimpaDataInicio()
 

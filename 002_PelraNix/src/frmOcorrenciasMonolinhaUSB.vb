@@ -60,10 +60,10 @@ Public Class frmOcorrenciasMonolinhaUSB
     End Sub
 
     ''' <summary>
-    ''' The start date is cleared last so that focus ends on it.
+    ''' Only the start date takes focus, so that focus ends on it without leaving it.
     ''' </summary>
     Private Sub LimpaTela()
-        LimpaDatafim()
+        mskDataFim.Clear()
         LimpaDataInicio()
         Me.grdOcorMonolinhaUSB.DataSource = Nothing
         UtilGrafico.LimpeGrafico()

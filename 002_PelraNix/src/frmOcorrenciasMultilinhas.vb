@@ -62,10 +62,10 @@ Public Class frmOcorrenciasMultilinhas
         mskDataFim.Focus()
     End Sub
     ''' <summary>
-    ''' The end date is cleared before the start date so that focus ends up in the start-date box.
+    ''' Only the start date takes focus, so that focus ends up in the start-date box.
     ''' </summary>
     Private Sub LimpaTela()
-        Me.LimpaDatafim()
+        Me.mskDataFim.Clear()
         Me.LimpaDataInicio()
         Me.grdOcorMultilinhas.DataSource = Nothing
         UtilGrafico.LimpeGrafico()

@@ -54,10 +54,10 @@ Public Class frmPreencheBancoDeDados
     End Sub
 
     ''' <summary>
-    ''' The start field is cleared last so focus ends on it rather than on the end date.
+    ''' Only the start field takes focus, so focus ends on it rather than on the end date.
     ''' </summary>
     Private Sub LimpaTela()
-        LimpaDatafim()
+        mskDataFim.Clear()
         LimpaDataInicio()
         grdArquivosEnviados.DataSource = Nothing
     End Sub
