@@ -80,6 +80,14 @@ Public Class MigracoesTests
         ' Access (OLE DB) só existe no Windows: o teste de conexão da escolha falha e a desfaz.
         Assert.Contains("O Banco de dados Access ainda não foi configurado para este ambiente", MarqueComMensagens(Tela, "rdAccess"))
         Assert.False(CType(Campo(Tela, "rdAccess"), RadioButton).Checked)
+        ' O destino escolhido pelo botão depois da origem abre a escolha do banco; outro destino a desfaz.
+        Escreva(Tela, "txtDiretorioDestino", "")
+        Escreva(Tela, "txtDiretorioOrigem", Outra)
+        Tela.CaminhoDeDestino = Pasta
+        Assert.True(CType(Campo(Tela, "grpBanco"), GroupBox).Enabled)
+        Marque(Tela, "rdMySql", True)
+        Tela.CaminhoDeDestino = NovaPasta()
+        Assert.False(CType(Campo(Tela, "rdMySql"), RadioButton).Checked)
     End Sub
 
     <Fact>

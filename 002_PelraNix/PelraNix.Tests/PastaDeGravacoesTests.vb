@@ -173,6 +173,8 @@ Public Class PastaDeGravacoesTests
         Escreva(Tela, "txtArquivo", Caminho(Lig, ".mp3"))
         Assert.Contains("Arquivo Convertido com sucesso: " & Caminho(Lig), String.Join("|", Clique(Tela, "btoConverter")))
         AssertWavDeUmSegundo(Caminho(Lig))
+        ' O MP3 fica livre depois da conversão.
+        File.Open(Caminho(Lig, ".mp3"), FileMode.Open, FileAccess.ReadWrite, FileShare.None).Dispose()
     End Sub
 
     <Fact>
@@ -205,16 +207,20 @@ Public Class PastaDeGravacoesTests
 
     <Fact>
     Public Sub ExcluiSoOsWavsJaConvertidos()
-        Dim Convertida As Ligacao = Grave(#9/1/2017 5:00:00 AM#, 964)
+        Dim Convertida As Ligacao = Grave(#8/31/2017 5:00:00 AM#, 964)
         Dim NaoConvertida As Ligacao = Grave(#9/2/2017 5:00:00 AM#, 965)
         CrieMp3(Caminho(Convertida))
 
         Dim Tela As frmDeleteArquivoWav = AbraPeloMenu(Of frmDeleteArquivoWav)("ExcluirArquivosWavToolStripMenuItem")
         Assert.Equal(Pasta, Tela.CaminhoGravacao)
-        Assert.Contains("Arquivos excluido com sucesso, quantidade: 1", String.Join("|", Intervalo(Tela, "btoDeletar", "01/09/2017", "02/09/2017")))
+        Assert.Contains("Arquivos excluido com sucesso, quantidade: 1", String.Join("|", Intervalo(Tela, "btoDeletar", "31/08/2017", "02/09/2017")))
         Assert.False(File.Exists(Caminho(Convertida)))
         Assert.True(File.Exists(Caminho(Convertida, ".mp3")))
         Assert.True(File.Exists(Caminho(NaoConvertida)))
+        ' Sem pasta de gravações na configuração a exclusão falha: a tela mostra o erro e a barra some.
+        Tela.ConfiguracaoDeGravacao = New ConfiguracaoGravacao(Nothing, FomatoArquivoGravacao.Mp3, False, 0, 60)
+        Assert.Contains("ArgumentNullException", String.Join("|", Intervalo(Tela, "btoDeletar", "31/08/2017", "02/09/2017")))
+        Assert.False(CType(Campo(Principal(), "StatusStrip"), StatusStrip).Items.OfType(Of ToolStripProgressBar)().Any(Function(Barra) Barra.Available))
     End Sub
 
 End Class

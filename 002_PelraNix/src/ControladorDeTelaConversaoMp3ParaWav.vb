@@ -19,11 +19,12 @@ Public Class ControladorDeTelaConversaoMp3ParaWav
 
             Dim Arquivo As String = _Tela.ArquivoParaConversao.Replace(".mp3", ".wav")
 
-            Dim ReadLer As New Mp3FileReader(_Tela.ArquivoParaConversao)
-            UtilBarraDeProgressao.AtualizeBarraDeProgressao()
+            Using ReadLer As New Mp3FileReader(_Tela.ArquivoParaConversao)
+                UtilBarraDeProgressao.AtualizeBarraDeProgressao()
 
-            ' CreateWaveFile reads the MP3 reader to its end and writes the decoded audio as WAV.
-            WaveFileWriter.CreateWaveFile(Arquivo, ReadLer)
+                ' CreateWaveFile reads the MP3 reader to its end and writes the decoded audio as WAV.
+                WaveFileWriter.CreateWaveFile(Arquivo, ReadLer)
+            End Using
             UtilBarraDeProgressao.FinalizeBarraDeProgressao()
             _Tela.LimpaTela()
             _Tela.ExibaMsgAdvertencia("Arquivo Convertido com sucesso: " + Arquivo)
@@ -45,7 +46,7 @@ Public Class ControladorDeTelaConversaoMp3ParaWav
         End If
 
         Try
-            ' FileInfo throws on a malformed path; the catch then rejects it without a warning.
+            ' FileInfo throws on a malformed path; the catch then rejects it with the same warning.
             Dim FI As FileInfo = New FileInfo(_Tela.ArquivoParaConversao)
 
             If (Not FI.Exists) Then
@@ -55,6 +56,7 @@ Public Class ControladorDeTelaConversaoMp3ParaWav
             End If
 
         Catch ex As Exception
+            _Tela.ExibaMsgAdvertencia("O arquivo para conversão informado não é válido.")
             Return False
         End Try
 

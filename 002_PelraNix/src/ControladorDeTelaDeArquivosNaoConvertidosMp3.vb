@@ -176,13 +176,12 @@ Public Class ControladorDeTelaDeArquivosNaoConvertidosMp3
         Dim Ligacao As Ligacao = Nothing
         Dim ListaDeLigacoes As New List(Of Ligacao)
 
-        ' The counter is the date as a yyyyMMdd number, taken from the formatted text by implicit
-        ' conversion. Each value is turned back into a day whose folder, yyyy_MM_dd, sits under
-        ' the audio root.
-        For i As Integer = _Tela.DataDeInicio.Value.ToString("yyyyMMdd") To _Tela.DataDeFim.Value.ToString("yyyyMMdd")
+        ' The counter is the number of days since the start date. Each value is turned into a day
+        ' whose folder, yyyy_MM_dd, sits under the audio root.
+        For i As Integer = 0 To (_Tela.DataDeFim.Value.Date - _Tela.DataDeInicio.Value.Date).Days
             Call UtilBarraDeProgressao.AtualizeBarraDeProgressao()
 
-            dataCorrente = UtilData.ObtenhaData(i)
+            dataCorrente = _Tela.DataDeInicio.Value.Date.AddDays(i)
             Str_Path = Path.Combine(ObtenhaConfiguracaoDeGravacao.CaminhoArquivoDeAudio, dataCorrente.ToString("yyyy_MM_dd"))
 
             DirectoryInfo = New DirectoryInfo(Str_Path)

@@ -51,9 +51,9 @@ Public Class ControladorDeTelaDeArquivosNaoFinalizados
         Dim DirectoryInfo As DirectoryInfo = Nothing
         Dim Ligacao As Ligacao = Nothing
 
-        For i As Integer = _Tela.DataDeInicio.Value.ToString("yyyyMMdd") To _Tela.DataDeFim.Value.ToString("yyyyMMdd")
+        For i As Integer = 0 To (_Tela.DataDeFim.Value.Date - _Tela.DataDeInicio.Value.Date).Days
             Call UtilBarraDeProgressao.AtualizeBarraDeProgressao()
-            dataCorrente = UtilData.ObtenhaData(i)
+            dataCorrente = _Tela.DataDeInicio.Value.Date.AddDays(i)
             Str_Path = Path.Combine(ObtenhaDiretorioAudio, dataCorrente.ToString("yyyy_MM_dd"))
 
             DirectoryInfo = New DirectoryInfo(Str_Path)
@@ -111,6 +111,7 @@ Public Class ControladorDeTelaDeArquivosNaoFinalizados
             If ListaDeLigacoes Is Nothing Then Return New List(Of LigacaoEmAndamento)
         Catch Excessao As Exception
             Lansaro_Componentes.Excessoes.LansaroGerenciadorDeExcessoes.RegistreExcessao(Excessao, "")
+            Throw
         End Try
         Return ListaDeLigacoes
     End Function

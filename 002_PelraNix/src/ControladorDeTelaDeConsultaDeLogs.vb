@@ -35,7 +35,7 @@ Public Class ControladorDeTelaDeConsultaDeLogs
         Catch ex As Exception
             Lansaro_Componentes.Excessoes.LansaroGerenciadorDeExcessoes.RegistreExcessao(ex, "")
             _Tela.ExibaMsgAdvertencia(ex.ToString)
-            UtilBarraDeProgressao.AtualizeBarraDeProgressao()
+            UtilBarraDeProgressao.FinalizeBarraDeProgressao()
         End Try
     End Sub
 #End Region

@@ -167,7 +167,7 @@ Public Class ControladorDeTelaDeMigracaoDeBancoDeDados
                     Ligacao = UtilArquivoWavLansaro.ObtenhaObjetoLigacaoNomeArquivoLansaroAntigo(Arquivo.FullName)
                     If Ligacao IsNot Nothing Then
                         RenomeieCopieArquivoParaDestino(Arquivo, Ligacao)
-                        If Not ListaContemArquivo(LstArquivosComDadosNoBanco, Ligacao.NomeDoArquivo) Then
+                        If Ligacao IsNot Nothing AndAlso Not ListaContemArquivo(LstArquivosComDadosNoBanco, Ligacao.NomeDoArquivo) Then
                             LstLigacao.Add(Ligacao)
                         End If
                     End If
@@ -199,9 +199,9 @@ Public Class ControladorDeTelaDeMigracaoDeBancoDeDados
                     ' Removes the origin path plus a path separator from the stored name. The remaining
                     ' relative name is used both for the destination path and for the duplicate
                     ' check. The replacement is case-sensitive.
-                    Ligacao.NomeDoArquivo = Trim(Ligacao.NomeDoArquivo.Replace(_Tela.CaminhoDeOrigem & Path.DirectorySeparatorChar, ""))
+                    Ligacao.NomeDoArquivo = Trim(Ligacao.NomeDoArquivo.Replace(_Tela.CaminhoDeOrigem.TrimEnd(Path.DirectorySeparatorChar) & Path.DirectorySeparatorChar, ""))
                     RenomeieCopieArquivoParaDestino(Arquivo, Ligacao)
-                    If Not ListaContemArquivo(LstArquivosComDadosNoBanco, Ligacao.NomeDoArquivo) Then
+                    If Ligacao IsNot Nothing AndAlso Not ListaContemArquivo(LstArquivosComDadosNoBanco, Ligacao.NomeDoArquivo) Then
                         LstLigacao.Add(Ligacao)
                     End If
                 End If
@@ -235,9 +235,10 @@ Public Class ControladorDeTelaDeMigracaoDeBancoDeDados
     ''' <summary>
     ''' Copies one recording to the destination under Ligacao.NomeDoArquivo, plus its WAV or MP3
     ''' companion when one exists. It skips the copy if the target already exists or is the same
-    ''' file. Errors are logged and swallowed, so one failed file does not stop the migration.
+    ''' file. Errors are logged and swallowed, so one failed file does not stop the migration; Ligacao
+    ''' then becomes Nothing, so the call of a file that was not copied is not registered.
     ''' </summary>
-    Private Sub RenomeieCopieArquivoParaDestino(Arquivo As FileInfo, Ligacao As Ligacao)
+    Private Sub RenomeieCopieArquivoParaDestino(Arquivo As FileInfo, ByRef Ligacao As Ligacao)
         Try
             Dim DiretorioLocal As DirectoryInfo = Nothing
             ' .mp3 is tested first, so a name containing both extensions is handled as MP3.
@@ -274,6 +275,7 @@ Public Class ControladorDeTelaDeMigracaoDeBancoDeDados
             End If
         Catch ex As Exception
             Lansaro_Componentes.Excessoes.LansaroGerenciadorDeExcessoes.RegistreExcessao(ex, "")
+            Ligacao = Nothing
         End Try
     End Sub
 

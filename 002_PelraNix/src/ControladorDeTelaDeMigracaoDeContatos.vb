@@ -175,8 +175,8 @@ Public Class ControladorDeTelaDeMigracaoDeContatos
         Dim Tipo As Integer = ObtenhaTipoBanco()
 
         If Tipo = 1 Then
-            ' The Jet 4.0 provider exists only for 32-bit, so 64-bit systems use ACE 12.0 instead.
-            If Environment.Is64BitOperatingSystem Then
+            ' The Jet 4.0 provider exists only for 32-bit processes, so 64-bit processes use ACE 12.0 instead.
+            If Environment.Is64BitProcess Then
                 Return String.Format("Provider=Microsoft.ACE.OLEDB.12.0;Data Source={0};Jet OLEDB:Database Password=<database-password>;", _Tela.ArquivoOrigem)
             Else
                 Return String.Format("Provider=Microsoft.Jet.OLEDB.4.0;Data Source={0};Jet OLEDB:Database Password=<database-password>;", _Tela.ArquivoOrigem)

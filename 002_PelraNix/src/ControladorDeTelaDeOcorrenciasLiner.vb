@@ -127,9 +127,8 @@ Public Class ControladorDeTelaDeOcorrenciasLiner
             Return False
         End If
 
-        ' The chart buckets by day of month, so both dates must fall in one month. Only the month
-        ' number is compared.
-        If _Tela.DataDeInicio.Value.Month <> _Tela.DataDeFim.Value.Month Then
+        ' The chart buckets by day of month, so both dates must fall in one month of one year.
+        If _Tela.DataDeInicio.Value.Month <> _Tela.DataDeFim.Value.Month OrElse _Tela.DataDeInicio.Value.Year <> _Tela.DataDeFim.Value.Year Then
             _Tela.ExibaMsgAdvertencia("Para esta operação a data de inicio e a data de fim devem ser no mes mês.")
             _Tela.LimpaDatafim()
             _Tela.LimpaDataInicio()

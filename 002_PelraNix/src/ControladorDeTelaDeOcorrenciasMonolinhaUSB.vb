@@ -130,7 +130,7 @@ Public Class ControladorDeTelaDeOcorrenciasMonolinhaUSB
 
         ' The chart is indexed by day of month, so a range covering two months would merge
         ' different days into the same bar.
-        If _Tela.DataDeInicio.Value.Month <> _Tela.DataDeFim.Value.Month Then
+        If _Tela.DataDeInicio.Value.Month <> _Tela.DataDeFim.Value.Month OrElse _Tela.DataDeInicio.Value.Year <> _Tela.DataDeFim.Value.Year Then
             _Tela.ExibaMsgAdvertencia("Para esta operação a data de inicio e a data de fim devem ser no mes mês.")
             _Tela.LimpaDatafim()
             _Tela.LimpaDataInicio()

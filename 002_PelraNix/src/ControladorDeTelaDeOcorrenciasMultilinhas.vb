@@ -133,7 +133,7 @@ Public Class ControladorDeTelaDeOcorrenciasMultilinhas
         End If
 
         ' Bars are keyed by day of month, so a range spanning two months is refused.
-        If _Tela.DataDeInicio.Value.Month <> _Tela.DataDeFim.Value.Month Then
+        If _Tela.DataDeInicio.Value.Month <> _Tela.DataDeFim.Value.Month OrElse _Tela.DataDeInicio.Value.Year <> _Tela.DataDeFim.Value.Year Then
             _Tela.ExibaMsgAdvertencia("Para esta operação a data de inicio e a data de fim devem ser no mes mês.")
             _Tela.LimpaDatafim()
             _Tela.LimpaDataInicio()

@@ -36,10 +36,10 @@ Public Class ControladorDeTelaDeletaArquivoWav
             Dim DiretorioDeControle As DirectoryInfo = Nothing
             Dim Contador As Long = 0
             UtilBarraDeProgressao.AtualizeBarraDeProgressao()
-            ' Each day is carried as a yyyyMMdd integer. It is turned back into a date to build
-            ' the yyyy_MM_dd folder name under the audio path.
-            For DiaCorrente As Integer = CInt(_Tela.DataDeInicio.Value.ToString("yyyyMMdd")) To CInt(_Tela.DataDeFim.Value.ToString("yyyyMMdd"))
-                CaminhoGeralDoWav = Path.Combine(_Tela.ConfiguracaoDeGravacao.CaminhoArquivoDeAudio, UtilData.ObtenhaData(DiaCorrente).ToString("yyyy_MM_dd"))
+            ' Each day is carried as its number of days since the start date. It is turned into a
+            ' date to build the yyyy_MM_dd folder name under the audio path.
+            For DiaCorrente As Integer = 0 To (_Tela.DataDeFim.Value.Date - _Tela.DataDeInicio.Value.Date).Days
+                CaminhoGeralDoWav = Path.Combine(_Tela.ConfiguracaoDeGravacao.CaminhoArquivoDeAudio, _Tela.DataDeInicio.Value.Date.AddDays(DiaCorrente).ToString("yyyy_MM_dd"))
                 DiretorioDeControle = New DirectoryInfo(CaminhoGeralDoWav)
                 ' Days with no folder are skipped without a message.
                 If DiretorioDeControle.Exists Then
@@ -58,7 +58,7 @@ Public Class ControladorDeTelaDeletaArquivoWav
             ' success.
             _Tela.ExibaMsgSucesso(String.Format("Arquivos excluido com sucesso, quantidade: {0}", Contador))
         Catch ex As Exception
-            UtilBarraDeProgressao.AtualizeBarraDeProgressao()
+            UtilBarraDeProgressao.FinalizeBarraDeProgressao()
             Lansaro_Componentes.Excessoes.LansaroGerenciadorDeExcessoes.RegistreExcessao(ex, "")
             _Tela.ExibaMsgAdvertencia(ex.ToString)
         End Try

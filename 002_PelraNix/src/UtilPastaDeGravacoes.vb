@@ -19,9 +19,9 @@ Public Class UtilPastaDeGravacoes
         Dim DirectoryInfo As DirectoryInfo = Nothing
         Dim Ligacao As Ligacao = Nothing
 
-        For i As Integer = DataInicio.ToString("yyyyMMdd") To DataFim.ToString("yyyyMMdd")
+        For i As Integer = 0 To (DataFim.Date - DataInicio.Date).Days
             Call UtilBarraDeProgressao.AtualizeBarraDeProgressao()
-            DirectoryInfo = New DirectoryInfo(Path.Combine(CaminhoArquivoDeAudio, UtilData.ObtenhaData(i).ToString("yyyy_MM_dd")))
+            DirectoryInfo = New DirectoryInfo(Path.Combine(CaminhoArquivoDeAudio, DataInicio.Date.AddDays(i).ToString("yyyy_MM_dd")))
             If DirectoryInfo.Exists Then
                 For Each Arquivo As FileInfo In DirectoryInfo.GetFiles("*.wav").Concat(DirectoryInfo.GetFiles("*.mp3"))
                     Call UtilBarraDeProgressao.AtualizeBarraDeProgressao()

@@ -89,11 +89,11 @@ Public Class frmDeleteArquivoWav
 #Region " Override "
 
     Public Sub ExibaMsgAdvertencia(ByVal Msg As String)
-        MsgBox(Msg, vbInformation, "Lansaro - Gerenciador de Suporte.")
+        MsgBox(Msg, vbExclamation, "Lansaro - Gerenciador de Suporte.")
     End Sub
 
     Public Sub ExibaMsgSucesso(ByVal Msg As String)
-        MsgBox(Msg, vbExclamation, "Lansaro - Gerenciador de Suporte.")
+        MsgBox(Msg, vbInformation, "Lansaro - Gerenciador de Suporte.")
     End Sub
 
 #End Region

@@ -14,12 +14,16 @@ Public Class frmMigradorBancoDeDadosLansaro
         End Set
     End Property
 
+    ''' <summary>
+    ''' Writing this property (the browse button) re-checks the target choice, as leaving the box does.
+    ''' </summary>
     Public Property CaminhoDeDestino() As String
         Get
             Return Me.txtDiretorioDestino.Text
         End Get
         Set(ByVal value As String)
             Me.txtDiretorioDestino.Text = value
+            Me.HabiliteSelecaoBancoDados()
         End Set
     End Property
 

@@ -74,11 +74,11 @@ Public Class frmPreencheBancoDeDados
     End Function
 
     Public Sub ExibaMsgAdvertencia(Msg As String)
-        MsgBox(Msg, MsgBoxStyle.Information, "Lansaro - Gerenciador de Suporte.")
+        MsgBox(Msg, MsgBoxStyle.Exclamation, "Lansaro - Gerenciador de Suporte.")
     End Sub
 
     Public Sub ExibaMsgSucesso(Msg As String)
-        MsgBox(Msg, MsgBoxStyle.Exclamation, "Lansaro - Gerenciador de Suporte.")
+        MsgBox(Msg, MsgBoxStyle.Information, "Lansaro - Gerenciador de Suporte.")
     End Sub
 
     Private Sub btoOk_Click(sender As System.Object, e As System.EventArgs) Handles btoOk.Click

@@ -12,8 +12,7 @@ Namespace Utilidades
         End Function
 
         ''' <summary>
-        ''' A data de um texto (ou número) yyyyMMdd; Nothing (01/01/0001) quando não é uma data, como
-        ''' 20240132 nos laços que contam os dias como números.
+        ''' A data de um texto (ou número) yyyyMMdd; Nothing (01/01/0001) quando não é uma data.
         ''' </summary>
         Public Shared Function ObtenhaData(ByVal DataAnoMesDia As String) As Date
             Dim Data As Date
