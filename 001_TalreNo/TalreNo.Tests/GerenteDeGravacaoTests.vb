@@ -189,6 +189,34 @@ Public Class GerenteDeGravacaoTests
         Assert.Contains("Conflito canal 251 - seriais: T7-C2,T7-C1", File.ReadAllText(Log))
     End Sub
 
+    <Fact>
+    Public Sub SemConfiguracaoMultilinhasOInicioNaoCai()
+        Banco("UPDATE configuracao_multilinhas SET codigo = 99 WHERE codigo = 1")
+        Try
+            Inicie()
+            Assert.Equal(1, Ocorrencias(3, "", 0))
+        Finally
+            Banco("UPDATE configuracao_multilinhas SET codigo = 1 WHERE codigo = 99")
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub FalhaAoGravarALigacaoNoBancoVaiParaOLog()
+        Dim Log As String = Path.Combine(Utilidades.UtilLogSistema.ObtenhaDiretorioDeLogs(Enumeradores.ProdutosLansaro.Indefinido), Now.ToString("yyyyMMdd") & ".log")
+        Dim Erros As Func(Of Integer) = Function() If(File.Exists(Log), File.ReadAllLines(Log).Count(Function(L) L.Contains("lansaro.ligacao_mes' doesn't exist")), 0)
+        Dim Antes As Integer = Erros()
+        Inicie()
+        EnvieAudio(254, 1, 1)
+        Espere(Function() Arquivo(254, ".rec") IsNot Nothing)
+        Banco("RENAME TABLE ligacao_mes TO ligacao_mes_t7")
+        Try
+            Envie(Parada(254, "T7-F", 0))
+            Espere(Function() Erros() > Antes)
+        Finally
+            Banco("RENAME TABLE ligacao_mes_t7 TO ligacao_mes")
+        End Try
+    End Sub
+
     '--- O serviço e a placa ---
 
     Private Sub Configure(ByVal Grava24h As Boolean, ByVal Minima As Integer, ByVal Maxima As Integer)

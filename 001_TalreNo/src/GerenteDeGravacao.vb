@@ -50,7 +50,7 @@ Public Class GerenteDeGravacao
             End If
         Catch ex As Exception
             LansaroGerenciadorDeExcessoes.RegistreExcessao(ex, "")
-            If Not _IniciouUDP Then
+            If Not _IniciouUDP AndAlso _ConfiguracaoGravacao IsNot Nothing AndAlso _ConfiguracaoMultiLinhas IsNot Nothing Then
                 InicializeUDP()
             End If
         End Try
@@ -556,7 +556,8 @@ Public Class GerenteDeGravacao
             If Not LigacaoEmCurso.NomeDoArquivo.Contains(".rec") AndAlso LigacaoRespeitouTempoMinimoDeLigacao(LigacaoEmCurso.DataDeInicioLigacao) Then
                 ObtenhaServicoDeLigacao().CadastreLigacao(0, LigacaoEmCurso, "")
             End If
-        Catch
+        Catch ex As Exception
+            LansaroGerenciadorDeExcessoes.RegistreExcessao(ex, "")
         End Try
     End Sub
 
@@ -797,10 +798,10 @@ Public Class GerenteDeGravacao
             Dim servico As New Lansaro_Componentes.Servicos.ServicoDeCanal
             Dim lista As List(Of Canal) = servico.ObtenhaTodosOsCanais
             For Each cnl As Canal In lista
-                _DicCanaisHabilitados.Add(cnl.NumeroDoCanal, cnl.EstaAtivo)
+                _DicCanaisHabilitados(cnl.NumeroDoCanal) = cnl.EstaAtivo
             Next
         Catch ex As Exception
-
+            LansaroGerenciadorDeExcessoes.RegistreExcessao(ex, "")
         End Try
     End Sub
 
