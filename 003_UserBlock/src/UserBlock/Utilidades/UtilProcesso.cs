@@ -29,7 +29,8 @@ namespace UserBlock.Utilidades
                     // first.
                     Processos = Process.GetProcessesByName(Exe.NomeDoArquivo.Replace(".exe", "").Trim());
                     foreach (Process Processo in Processos)
-                        Processo.Kill();
+                        using (Processo)
+                            Processo.Kill();
                 }
             }
             catch (Exception)
