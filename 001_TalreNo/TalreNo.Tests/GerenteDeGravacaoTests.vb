@@ -142,6 +142,18 @@ Public Class GerenteDeGravacaoTests
     End Sub
 
     <Fact>
+    Public Sub FalhaNaEscutaEmTempoRealNaoRepeteOAudioNoArquivo()
+        Inicie()
+        Banco("RENAME TABLE escuta_tempo_real TO escuta_tempo_real_t7")
+        Try
+            EnvieAudio(255, 1, 80)
+            Espere(Function() Pendentes(255) = 0 AndAlso Arquivo(255, ".rec") IsNot Nothing AndAlso New FileInfo(Arquivo(255, ".rec")).Length = 80044)
+        Finally
+            Banco("RENAME TABLE escuta_tempo_real_t7 TO escuta_tempo_real")
+        End Try
+    End Sub
+
+    <Fact>
     Public Sub DuracaoMinimaDescartaEMaximaEncerra()
         Inicie(Minima:=60, Maxima:=0)
         EnvieAudio(247, 1, 3)

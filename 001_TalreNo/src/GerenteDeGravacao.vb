@@ -240,13 +240,19 @@ Public Class GerenteDeGravacao
     End Sub
 
     Private Sub VerifiqueEscutaEmTempoReal(ByVal Canal As Integer, ByVal BufferSujo As Byte(), ByVal Qtde As Integer)
-        Dim ListaDeSolicitacoesDeEscutaEmTempoReal As List(Of EscutaTempoReal) = ObtenhaServicoEscutaTempoReal().ObtenhaSolicitacoesDeEscutaEmTempoReal()
+        ' A failure here is logged and the recording goes on: the buffer, already in the file, is
+        ' dropped by the caller all the same.
+        Try
+            Dim ListaDeSolicitacoesDeEscutaEmTempoReal As List(Of EscutaTempoReal) = ObtenhaServicoEscutaTempoReal().ObtenhaSolicitacoesDeEscutaEmTempoReal()
 
-        For Each Pessoa As EscutaTempoReal In ListaDeSolicitacoesDeEscutaEmTempoReal
-            If Pessoa.Canal = Canal Then
-                ObtenhaUDPEscutaEmTempoReal.EnvieBufferPCM(Pessoa.IPSolicitante, Pessoa.Porta, BufferSujo, Qtde)
-            End If
-        Next
+            For Each Pessoa As EscutaTempoReal In ListaDeSolicitacoesDeEscutaEmTempoReal
+                If Pessoa.Canal = Canal Then
+                    ObtenhaUDPEscutaEmTempoReal.EnvieBufferPCM(Pessoa.IPSolicitante, Pessoa.Porta, BufferSujo, Qtde)
+                End If
+            Next
+        Catch ex As Exception
+            LansaroGerenciadorDeExcessoes.RegistreExcessao(ex, "")
+        End Try
     End Sub
 
     Private Function ObtenhaServicoEscutaTempoReal() As ServicoDeEscutaEmTempoReal

@@ -48,6 +48,7 @@ Public Class MigracoesTests
         Dim Dia As String = Directory.CreateDirectory(Path.Combine(Origem, "2016_02_03")).FullName
         File.WriteAllText(Path.Combine(Dia, "20160203_090000_703_2_T6-A_1144445555.wav"), "")
         File.WriteAllText(Path.Combine(Dia, "outro_nome.wav"), "")
+        File.WriteAllText(Path.Combine(Dia, "20160203_091500_704_2_T6-A_.rec"), "")
         Dim Tela As frmMigradorBancoDeDadosLansaro = AbraPeloMenu(Of frmMigradorBancoDeDadosLansaro)("ToolStripMenuItem2")
         Marque(Tela, "rdNovo", True)
         Escreva(Tela, "txtDiretorioDestino", Destino)

@@ -130,6 +130,7 @@ Public Class PastaDeGravacoesTests
         Assert.Empty(Intervalo(Tela, "btoOk", "01/05/2017", "01/05/2017"))
         Assert.Equal({Path.GetFileName(Parada.NomeDoArquivo)}, Arquivos(Tela, "grdLigNaoFinalizada"))
         Assert.Empty(Clique(Tela, "btoFinalizarTodos"))
+        Assert.Contains("Não existem Arquivos para serem finalizados.", String.Join("|", Clique(Tela, "btoFinalizarTodos")))
 
         Dim Wav As String = Path.Combine(Pasta, "2017_05_01", Path.GetFileNameWithoutExtension(Parada.NomeDoArquivo) & ".wav")
         AssertWavDeUmSegundo(Wav)
@@ -151,6 +152,9 @@ Public Class PastaDeGravacoesTests
         Dim Tela As frmArquivosNaoConvertidosMp3 = AbraPeloMenu(Of frmArquivosNaoConvertidosMp3)("VerificarArquivosQueNãoForamConvertidosParaMp3ToolStripMenuItem")
         Assert.Empty(Intervalo(Tela, "btoOk", "01/06/2017", "01/06/2017"))
         Assert.Equal({NoBanco, ForaDoBanco}.Select(Function(L) Path.GetFileName(L.NomeDoArquivo)), Arquivos(Tela, "grdArquivosNaoConvertidos").OrderBy(Function(N) N))
+        ' Outras datas na tela depois da lista não mudam o que já está no banco.
+        Escreva(Tela, "mskDtInicio", "02/06/2017")
+        Escreva(Tela, "mskDataFim", "02/06/2017")
         Assert.Contains("Qtde Arquivos Processados: 2", String.Join("|", Clique(Tela, "btoConverterTodos")))
 
         For Each Lig As Ligacao In {NoBanco, ForaDoBanco}
@@ -161,6 +165,7 @@ Public Class PastaDeGravacoesTests
         Dim NoDia As List(Of Ligacao) = Registradas(#6/1/2017#)
         Assert.True(NoDia.Single(Function(L) L.NumeroDoCanal = 959).ConverteuMp3)
         Assert.Equal(120, NoDia.Single(Function(L) L.NumeroDoCanal = 960).CodigoOcorrenciaDuranteGravacao)
+        Assert.True(NoDia.Single(Function(L) L.NumeroDoCanal = 960).ConverteuMp3)
     End Sub
 
     <Fact>

@@ -56,8 +56,7 @@ Public Class ControladorDeTelaDeArquivosNaoConvertidosMp3
             Call UtilBarraDeProgressao.AtualizeBarraDeProgressao()
 
             Dim Ligacao_Rec As Ligacao = Nothing
-            ' Loaded once before the loop, using the dates now on the screen. If they were changed
-            ' after listing, this range can differ from the one the files came from.
+            ' Loaded once before the loop, for the days of the listed files.
             Dim ListaDeLigacoes As List(Of Ligacao) = ObtenhaLigacoesDoBanco()
             Dim Arquivo As FileInfo = Nothing
 
@@ -78,6 +77,7 @@ Public Class ControladorDeTelaDeArquivosNaoConvertidosMp3
                 If Ligacao_Rec Is Nothing Then
                     ConvertaMp3(arquivoDaPasta)
                     arquivoDaPasta.CodigoOcorrenciaDuranteGravacao = 120
+                    arquivoDaPasta.ConverteuMp3 = True
                     ObtenhaServicoDeLigacao.CadastreLigacao(0, arquivoDaPasta, "")
                 ElseIf Ligacao_Rec.ConverteuMp3 Then
                     ConvertaMp3(arquivoDaPasta)
@@ -210,7 +210,7 @@ Public Class ControladorDeTelaDeArquivosNaoConvertidosMp3
     End Function
 
     Private Function ObtenhaFiltroDePesquisa() As DadosPesquisaDeLigacao
-        Return New DadosPesquisaDeLigacao(False, False, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, False, "", "", _Tela.DataDeInicio.Value, _Tela.DataDeFim.Value, False)
+        Return New DadosPesquisaDeLigacao(False, False, True, Nothing, Nothing, Nothing, Nothing, Nothing, Nothing, False, "", "", _Tela.ArquivosNaoConvertidos.Min(Function(L) L.DataDeInicioLigacao), _Tela.ArquivosNaoConvertidos.Max(Function(L) L.DataDeInicioLigacao), False)
     End Function
 
     Private Function ObtenhaConfiguracaoDeGravacao() As ConfiguracaoGravacao

@@ -154,6 +154,8 @@ Public Class ControladorDeTelaDeArquivosNaoFinalizados
                 Ligacao.FinalizeArquivoWav(Me.PossuiFsk, True, ObtenhaConfiguracaoMultilinhas)
                 ObtenhaServicoDeLigacao.CadastreLigacao(0, Ligacao, "")
             Next
+            ' The finalized calls leave the screen, so finalizing again cannot register them twice.
+            _Tela.CarregaGrid(New List(Of Ligacao))
 
             Call UtilBarraDeProgressao.FinalizeBarraDeProgressao()
 

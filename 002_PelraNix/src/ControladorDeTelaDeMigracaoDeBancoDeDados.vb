@@ -236,7 +236,8 @@ Public Class ControladorDeTelaDeMigracaoDeBancoDeDados
     ''' Copies one recording to the destination under Ligacao.NomeDoArquivo, plus its WAV or MP3
     ''' companion when one exists. It skips the copy if the target already exists or is the same
     ''' file. Errors are logged and swallowed, so one failed file does not stop the migration; Ligacao
-    ''' then becomes Nothing, so the call of a file that was not copied is not registered.
+    ''' then becomes Nothing, as for a file that is neither .mp3 nor .wav (such as an unfinished
+    ''' .rec), so the call of a file that was not copied is not registered.
     ''' </summary>
     Private Sub RenomeieCopieArquivoParaDestino(Arquivo As FileInfo, ByRef Ligacao As Ligacao)
         Try
@@ -272,6 +273,8 @@ Public Class ControladorDeTelaDeMigracaoDeBancoDeDados
                 If UtilArquivoWavLansaro.ArquivoJaFoiConvertidoParaMp3(Arquivo.FullName) Then
                     FileCopy(Arquivo.FullName.Replace(".wav", ".mp3"), Path.Combine(_Tela.CaminhoDeDestino, ArquivoLocal.FullName.Replace(".wav", ".mp3")))
                 End If
+            Else
+                Ligacao = Nothing
             End If
         Catch ex As Exception
             Lansaro_Componentes.Excessoes.LansaroGerenciadorDeExcessoes.RegistreExcessao(ex, "")
