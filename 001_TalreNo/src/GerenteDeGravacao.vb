@@ -20,7 +20,7 @@ Public Class GerenteDeGravacao
     Private Const QUANTIDADE_BYTES_ACUMULADOS As Integer = 40000
     Private _IniciouUDP As Boolean = False
 
-    Private _Srv As ServicoDeEscutaEmTempoReal = Nothing
+    Private _SrvEscutaTempoReal As ServicoDeEscutaEmTempoReal = Nothing
     Private _SrvDeOcorrencia As Servicos.ServicoDeOcorrencia
     Private _ServicoConHardware As ServicoDeConexaoDeHardware
     Private _SrvDeLigacao As ServicoDeLigacao = Nothing
@@ -151,9 +151,9 @@ Public Class GerenteDeGravacao
 
     Private Sub TrateCanalComTensaoBaixa(ByVal Canal As Integer, ByVal Buffer() As Byte)
         Try
-            Dim serviodeOcorrencia As Servicos.ServicoDeOcorrencia = New Servicos.ServicoDeOcorrencia()
+            Dim servicoDeOcorrencia As Servicos.ServicoDeOcorrencia = New Servicos.ServicoDeOcorrencia()
             Dim SerialHardware As String = UtilBuffer.ObtenhaSerialBufferTensaoBaixa(Buffer)
-            serviodeOcorrencia.RegistreOcorrencia(New Ocorrencia(OcorrenciasLansaroMultilinhas.FioTelefoneDesconectado, ProdutosLansaro.GravadorMultiLinhas, SerialHardware, Now, Now, Canal))
+            servicoDeOcorrencia.RegistreOcorrencia(New Ocorrencia(OcorrenciasLansaroMultilinhas.FioTelefoneDesconectado, ProdutosLansaro.GravadorMultiLinhas, SerialHardware, Now, Now, Canal))
             ObtenhaServicoDeNotificacao.NotifiqueLinhaDesconectada(ProdutosLansaro.GravadorMultiLinhas, Canal, SerialHardware)
         Catch ex As Exception
             LansaroGerenciadorDeExcessoes.RegistreExcessao(ex, "")
@@ -177,7 +177,7 @@ Public Class GerenteDeGravacao
                 InicieArquivoWav(Canal)
                 AtualizeBuffersNaoEnviados(Canal, Buffer, Quantidade)
                 AtualizeChamadaEmCursoXmlSupervisor(Canal)
-                AtualizeChamdaEmCursoUDPIntegracao(Canal)
+                AtualizeChamadaEmCursoUDPIntegracao(Canal)
             Else
                 ValideBinaRecebida(Canal)
                 Lig = _DicDeLigacoesEmAndamento.Item(Canal)
@@ -256,11 +256,11 @@ Public Class GerenteDeGravacao
     End Sub
 
     Private Function ObtenhaServicoEscutaTempoReal() As ServicoDeEscutaEmTempoReal
-        If Me._Srv Is Nothing Then
-            Me._Srv = New ServicoDeEscutaEmTempoReal
+        If Me._SrvEscutaTempoReal Is Nothing Then
+            Me._SrvEscutaTempoReal = New ServicoDeEscutaEmTempoReal
         End If
 
-        Return Me._Srv
+        Return Me._SrvEscutaTempoReal
     End Function
 
     Private Sub AtualizeDataInicioFimChamadaRecebida(ByVal Canal As Integer)
@@ -277,7 +277,7 @@ Public Class GerenteDeGravacao
         End If
     End Sub
 
-    Private Sub AtualizeChamdaEmCursoUDPIntegracao(ByVal Canal As Integer)
+    Private Sub AtualizeChamadaEmCursoUDPIntegracao(ByVal Canal As Integer)
         If Me._DicDeLigacoesEmAndamento.ContainsKey(Canal) Then
             Me.ObtenhaServicoDeIntegracao.EnvieMsgGravacaoIniciada(Canal)
         End If
@@ -380,7 +380,7 @@ Public Class GerenteDeGravacao
         End If
     End Function
 
-    Private Function ObtenhaSerialHardwareDicDeCanaisPorSerial(ByVal Canal As String) As String
+    Private Function ObtenhaSerialHardwareDicDeCanaisPorSerial(ByVal Canal As Integer) As String
         Dim LC As List(Of Integer)
         For Each Serial As String In _DicDeCanalPorSerial.Keys
             LC = _DicDeCanalPorSerial.Item(Serial)
@@ -399,7 +399,7 @@ Public Class GerenteDeGravacao
         Try
             If Buffer.Length > 1 Then
                 Dim SerialHardware As String = UtilBuffer.ObtenhaSerialBufferDeStop(Buffer)
-                AdicioneCanaisEmConflito(SerialHardware, Canal)
+                AdicioneCanalDoSerial(SerialHardware, Canal)
                 VerifiqueChoqueDeCanais(SerialHardware, Canal)
             End If
             If Me._DicDeLigacoesEmAndamento.ContainsKey(Canal) Then
@@ -463,7 +463,7 @@ Public Class GerenteDeGravacao
                 AtualizeDataEHoraFimLigacao(ligacao, Buffer, Canal)
                 FinalizaArquivoWav(ligacao)
                 AtualizaSupervisoresIntegracao(ligacao)
-                AtualizexmlLigacaoEmAndamento(ligacao)
+                AtualizeXmlLigacaoEmAndamento(ligacao)
                 GraveNoBancoDeDados(ligacao)
                 GereLogPercaConexao(ehPercaCon, ligacao)
             End If
@@ -548,7 +548,7 @@ Public Class GerenteDeGravacao
         End Try
     End Sub
 
-    Private Sub AtualizexmlLigacaoEmAndamento(ByVal Lig As Ligacao)
+    Private Sub AtualizeXmlLigacaoEmAndamento(ByVal Lig As Ligacao)
         Try
             AtualizeLigacaoEmAndamento(Lig, True, False)
         Catch ex As Exception
@@ -630,7 +630,7 @@ Public Class GerenteDeGravacao
     End Function
 
     Private Sub TrateBina(ByVal Buffer() As Byte, ByVal Canal As Integer)
-        Dim Bina As String = ""
+        Dim Posicao As String = ""
 
         VerifiqueSeEhBinaDeOutraLigacao(Canal)
         If RejeitaBina(Canal) Then Exit Sub
@@ -640,8 +640,8 @@ Public Class GerenteDeGravacao
             _DicDeLigacoesEmAndamento.Add(Canal, New Ligacao(0, "", Canal, TipoDeLigacao.Receptora, "", New List(Of Contato), "", "", ProdutosLansaro.GravadorMultiLinhas, Now, Nothing, Now, Date.Now, 0, False, False, "", 0, "", ""))
             _DicDeLigacoesEmAndamento.Item(Canal).InicieArquivoWav(UtilDiretorio.ObtenhaDiretorioDoDia(_ConfiguracaoGravacao.CaminhoArquivoDeAudio), ProdutosLansaro.GravadorMultiLinhas)
             Lig = _DicDeLigacoesEmAndamento.Item(Canal)
-            Bina = Buffer(3)
-            Lig.AdicioneBina(New BinaMultiLinha(Bina, Buffer(4), Now))
+            Posicao = Buffer(3)
+            Lig.AdicioneBina(New BinaMultiLinha(Posicao, Buffer(4), Now))
 
             If Not _DicLigacoesEmCursoXml.ContainsKey(Lig.NumeroDoCanal) Then
                 Me._DicLigacoesEmCursoXml.Add(Lig.NumeroDoCanal, New LigacaoEmAndamento(Lig.NumeroDoCanal, Lig.DataDeInicioLigacao.ToString("dd/MM/yyyy"), "", Lig.HoraInicioLigacao.ToString("HH:mm:ss"), "", ProdutosLansaro.GravadorMultiLinhas, "", ""))
@@ -650,8 +650,8 @@ Public Class GerenteDeGravacao
             AtualizeDicionarioDeLigacoes(Canal, Lig)
         Else
             Lig = _DicDeLigacoesEmAndamento.Item(Canal)
-            Bina = Buffer(3)
-            Lig.AdicioneBina(New BinaMultiLinha(Bina, Buffer(4), Now))
+            Posicao = Buffer(3)
+            Lig.AdicioneBina(New BinaMultiLinha(Posicao, Buffer(4), Now))
             AtualizeDicionarioDeLigacoes(Canal, Lig)
             AtualizeDicionarioTimerBinaIntegracao(Canal)
         End If
@@ -713,7 +713,6 @@ Public Class GerenteDeGravacao
     End Sub
 
     Private Sub VerifiqueChoqueDeCanais(ByVal Serial As String, ByVal Canal As Integer)
-        Dim ListaDeCanaisEmConflito As New List(Of String)
         For Each SerialHardware As String In _DicDeCanalPorSerial.Keys
             For Each CanalDicCanal As Integer In _DicDeCanalPorSerial.Item(SerialHardware)
                 ObtenhaCanaisEmConflito(SerialHardware, CanalDicCanal)
@@ -723,8 +722,6 @@ Public Class GerenteDeGravacao
 
     Private Sub ObtenhaCanaisEmConflito(ByVal Serial As String, ByVal Canal As Integer)
         Dim ListaDeCanaisEmConflito As New List(Of String)
-        Dim SerialAtual As String = String.Empty
-        Dim SerialCanalRep As String = String.Empty
         For Each SerialHardware As String In _DicDeCanalPorSerial.Keys
             If Not String.Equals(SerialHardware, Serial) Then
                 For Each CanalDicCanal As Integer In _DicDeCanalPorSerial.Item(SerialHardware)
@@ -767,11 +764,11 @@ Public Class GerenteDeGravacao
         UtilLogSistema.GereLog(Msg, ProdutosLansaro.GravadorMultiLinhas)
     End Sub
 
-    Private Sub AdicioneCanaisEmConflito(ByVal Serial As String, ByVal Canal As Integer)
+    Private Sub AdicioneCanalDoSerial(ByVal Serial As String, ByVal Canal As Integer)
         If Not Me._DicDeCanalPorSerial.ContainsKey(Serial) Then
-            Dim NovoDicCanais As New List(Of Integer)
-            NovoDicCanais.Add(Canal)
-            Me._DicDeCanalPorSerial.Add(Serial, NovoDicCanais)
+            Dim NovaListaDeCanais As New List(Of Integer)
+            NovaListaDeCanais.Add(Canal)
+            Me._DicDeCanalPorSerial.Add(Serial, NovaListaDeCanais)
         Else
             If Not Me._DicDeCanalPorSerial.Item(Serial).Contains(Canal) Then
                 Me._DicDeCanalPorSerial.Item(Serial).Add(Canal)
