@@ -5,7 +5,7 @@ using System.Collections.Generic;
 
 class UtilCanal
 {
-    static ServicoDeCanal _ServicoDecanal = null;
+    static ServicoDeCanal _ServicoDeCanal = null;
     static List<Canal> _ListaDeCanais = new List<Canal>();
 
     public static int ObtenhaNumeroCanalDeslocado(int PrimeiraLinha, int CanalReal)
@@ -47,9 +47,9 @@ class UtilCanal
 
     static ServicoDeCanal ObtenhaServicoDeCanal()
     {
-        if (_ServicoDecanal == null)
-            _ServicoDecanal = new ServicoDeCanal();
+        if (_ServicoDeCanal == null)
+            _ServicoDeCanal = new ServicoDeCanal();
 
-        return _ServicoDecanal;
+        return _ServicoDeCanal;
     }
 }

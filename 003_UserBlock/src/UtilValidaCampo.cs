@@ -15,8 +15,6 @@ class UtilValidaCampo
         int num = 0;
         
         // Only whole numbers in Int32 range pass.
-        bool N = Int32.TryParse(Campo, out num);
-
-        return N;
+        return Int32.TryParse(Campo, out num);
     }
 }

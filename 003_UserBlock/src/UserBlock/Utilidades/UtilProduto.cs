@@ -141,8 +141,6 @@ namespace UserBlock.Utilidades
             //Retorna o produto de integração através da tela corrente no configurador.
             //Caso venha a ser implementado um novo produto de integração, essa função tem que devidamente alterada.
 
-            bool LevantaExcessao = false;
-
             if (TelaEmConfig is ConfigEvoIP)
             {
                 return ProdutosLansaro.RastreioIP;
@@ -156,10 +154,7 @@ namespace UserBlock.Utilidades
                 return ProdutosLansaro.Rastreio;
             }
 
-            if (!LevantaExcessao)
-                throw new ApplicationException("Produto não implementado para obtenção da integração.");
-
-            return null; 
+            throw new ApplicationException("Produto não implementado para obtenção da integração.");
         }
     }
 }
