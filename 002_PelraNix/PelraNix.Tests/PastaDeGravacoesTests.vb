@@ -223,7 +223,7 @@ Public Class PastaDeGravacoesTests
         Assert.True(File.Exists(Caminho(Convertida, ".mp3")))
         Assert.True(File.Exists(Caminho(NaoConvertida)))
         ' Sem pasta de gravações na configuração a exclusão falha: a tela mostra o erro e a barra some.
-        Tela.ConfiguracaoDeGravacao = New ConfiguracaoGravacao(Nothing, FomatoArquivoGravacao.Mp3, False, 0, 60)
+        Tela.ConfiguracaoDeGravacao = New ConfiguracaoGravacao(Nothing, FormatoArquivoGravacao.Mp3, False, 0, 60)
         Assert.Contains("ArgumentNullException", String.Join("|", Intervalo(Tela, "btoDeletar", "31/08/2017", "02/09/2017")))
         Assert.False(CType(Campo(Principal(), "StatusStrip"), StatusStrip).Items.OfType(Of ToolStripProgressBar)().Any(Function(Barra) Barra.Available))
     End Sub

@@ -138,7 +138,7 @@ Public Class ControladorDeTelaDeArquivosNaoConvertidosMp3
     Private Function Telaok() As Boolean
         ' With .wav as the configured format there is nothing to convert, so the search is
         ' refused.
-        If ObtenhaConfiguracaoDeGravacao.FormatoDeGravacao.Equals(Lansaro_Componentes.Enumeradores.FomatoArquivoGravacao.Wav) Then
+        If ObtenhaConfiguracaoDeGravacao.FormatoDeGravacao.Equals(Lansaro_Componentes.Enumeradores.FormatoArquivoGravacao.Wav) Then
             _Tela.ExibaMsgAdvertencia("O tipo de arquivo definido na configuração é .Wav, verifique!")
             _Tela.LimpaTela()
             Return False

@@ -50,7 +50,7 @@ Namespace Enumeradores
         Identificada = 4
     End Enum
 
-    Public Enum FomatoArquivoGravacao
+    Public Enum FormatoArquivoGravacao
         Wav = 1
         Mp3 = 2
     End Enum

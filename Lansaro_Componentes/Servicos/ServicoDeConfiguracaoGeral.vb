@@ -15,7 +15,7 @@ Namespace Servicos
             Using Conexao As New ConexaoGenerica("")
                 Dim Cursor As BancoDeDados.LansaroDBCursor = Conexao.ExecuteSql("SELECT * FROM configuracao_gravacao WHERE codigo = 1")
                 If Not Cursor.TemRegistro() Then Return Nothing
-                Return New ConfiguracaoGravacao(Cursor.ObtenhaString("caminho_arquivo_audio"), CType(Cursor.ObtenhaInteiro("formato_gravacao"), FomatoArquivoGravacao),
+                Return New ConfiguracaoGravacao(Cursor.ObtenhaString("caminho_arquivo_audio"), CType(Cursor.ObtenhaInteiro("formato_gravacao"), FormatoArquivoGravacao),
                                                 Cursor.ObtenhaBooleano("grava_24h"), Cursor.ObtenhaInteiro("duracao_minima"), Cursor.ObtenhaInteiro("duracao_maxima"))
             End Using
         End Function
