@@ -41,7 +41,7 @@ Public Class frmConsultaLog
             Return ProdutosLansaro.Gravador_E1
 
         ElseIf rdGerenciadorServico.Checked Then
-            Return ProdutosLansaro.Gerenciador_de_Servio
+            Return ProdutosLansaro.Gerenciador_de_Servico
 
         ElseIf rdMonolinha.Checked Then
             Return ProdutosLansaro.Gravador_GMR

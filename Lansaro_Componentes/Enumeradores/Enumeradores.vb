@@ -14,7 +14,7 @@ Namespace Enumeradores
         Gravador_Analogico = 6
         FSK = 7
         Gerenciador = 8
-        Gerenciador_de_Servio = 9
+        Gerenciador_de_Servico = 9
         Rastreio = 10
         RastreioIP = 11
         RastreioE1 = 12
