@@ -263,7 +263,7 @@ Partial Class frmOcorrenciasLiner
         '
         'SeriaHardwareDataGridViewTextBoxColumn
         '
-        Me.SeriaHardwareDataGridViewTextBoxColumn.DataPropertyName = "SeriaHardware"
+        Me.SeriaHardwareDataGridViewTextBoxColumn.DataPropertyName = "SerialHardware"
         Me.SeriaHardwareDataGridViewTextBoxColumn.HeaderText = "Serial Hard."
         Me.SeriaHardwareDataGridViewTextBoxColumn.Name = "SeriaHardwareDataGridViewTextBoxColumn"
         Me.SeriaHardwareDataGridViewTextBoxColumn.ReadOnly = True

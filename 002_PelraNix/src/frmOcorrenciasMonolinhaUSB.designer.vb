@@ -219,7 +219,7 @@ Partial Class frmOcorrenciasMonolinhaUSB
         '
         'SeriaHardwareDataGridViewTextBoxColumn
         '
-        Me.SeriaHardwareDataGridViewTextBoxColumn.DataPropertyName = "SeriaHardware"
+        Me.SeriaHardwareDataGridViewTextBoxColumn.DataPropertyName = "SerialHardware"
         Me.SeriaHardwareDataGridViewTextBoxColumn.HeaderText = "Serial Hard."
         Me.SeriaHardwareDataGridViewTextBoxColumn.Name = "SeriaHardwareDataGridViewTextBoxColumn"
         Me.SeriaHardwareDataGridViewTextBoxColumn.ReadOnly = True

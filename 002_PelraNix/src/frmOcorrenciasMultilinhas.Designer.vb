@@ -231,7 +231,7 @@ Partial Class frmOcorrenciasMultilinhas
         '
         'SeriaHardwareDataGridViewTextBoxColumn
         '
-        Me.SeriaHardwareDataGridViewTextBoxColumn.DataPropertyName = "SeriaHardware"
+        Me.SeriaHardwareDataGridViewTextBoxColumn.DataPropertyName = "SerialHardware"
         Me.SeriaHardwareDataGridViewTextBoxColumn.HeaderText = "Serial Hard."
         Me.SeriaHardwareDataGridViewTextBoxColumn.Name = "SeriaHardwareDataGridViewTextBoxColumn"
         Me.SeriaHardwareDataGridViewTextBoxColumn.ReadOnly = True

@@ -13,11 +13,11 @@ Namespace ObjetosDeNegocio
             {2, {"", "Conexão com o Gravador.", "Perca de Conexão com o Gravador.", "Abertura do Software de Gravação.", "Fechamento do Software de Gravação.", "Linha Desconectada ou Baixa Tensão.", "Erro no Sistema.", "Estouro do Tempo Máximo de Gravação."}},
             {5, {"", "", "Fechamento do Software de Gravação.", "Encerramento do Software de Gravação por Excessão.", "Perda de Conexão com a Rede.", "Perda de Conexão com a Central.", "Interrupção Recebimento de Pacotes.", "Estouro do Tempo Máximo de Gravação."}}}
 
-        Public Sub New(ByVal CodigoOcorrencia As Integer, ByVal Produto As ProdutosLansaro, ByVal SeriaHardware As String,
+        Public Sub New(ByVal CodigoOcorrencia As Integer, ByVal Produto As ProdutosLansaro, ByVal SerialHardware As String,
                        ByVal DataInicioOcorrencia As Date, ByVal HoraOcorrencia As Date, ByVal NumeroDoCanal As Integer)
             Me.CodigoOcorrencia = CodigoOcorrencia
             Me.Produto = Produto
-            Me.SeriaHardware = SeriaHardware
+            Me.SerialHardware = SerialHardware
             Me.DataInicioOcorrencia = DataInicioOcorrencia
             Me.HoraOcorrencia = HoraOcorrencia
             Me.NumeroDoCanal = NumeroDoCanal
@@ -25,7 +25,7 @@ Namespace ObjetosDeNegocio
 
         Public Property CodigoOcorrencia As Integer
         Public Property Produto As ProdutosLansaro
-        Public Property SeriaHardware As String
+        Public Property SerialHardware As String
         Public Property DataInicioOcorrencia As Date
         Public Property HoraOcorrencia As Date
         Public Property NumeroDoCanal As Integer

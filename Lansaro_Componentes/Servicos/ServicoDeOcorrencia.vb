@@ -29,7 +29,7 @@ Namespace Servicos
         Public Sub RegistreOcorrencia(ByVal Ocorrencia As ObjetosDeNegocio.Ocorrencia)
             Using Conexao As New ConexaoGenerica("")
                 Conexao.ExecuteSql("INSERT INTO ocorrencia (codigo_ocorrencia, produto, serial_hardware, data_ocorrencia, hora_ocorrencia, numero_canal) VALUES (@p0, @p1, @p2, @p3, @p4, @p5)",
-                                   Ocorrencia.CodigoOcorrencia, CInt(Ocorrencia.Produto), Ocorrencia.SeriaHardware, Ocorrencia.DataInicioOcorrencia, Ocorrencia.HoraOcorrencia, Ocorrencia.NumeroDoCanal)
+                                   Ocorrencia.CodigoOcorrencia, CInt(Ocorrencia.Produto), Ocorrencia.SerialHardware, Ocorrencia.DataInicioOcorrencia, Ocorrencia.HoraOcorrencia, Ocorrencia.NumeroDoCanal)
             End Using
         End Sub
 
