@@ -16,7 +16,7 @@ Public Class AlarmeE1
     Public Property DataAlarme As Date
     Public Property ArquivoEmGravacao As String
 
-    Public ReadOnly Property DataAlarmeFormatad As String
+    Public ReadOnly Property DataAlarmeFormatada As String
         Get
             Return DataAlarme.ToString("dd/MM/yyyy")
         End Get

@@ -294,7 +294,7 @@ Partial Class frmAlarmesE1
         '
         'DataAlarmeFormatadDataGridViewTextBoxColumn
         '
-        Me.DataAlarmeFormatadDataGridViewTextBoxColumn.DataPropertyName = "DataAlarmeFormatad"
+        Me.DataAlarmeFormatadDataGridViewTextBoxColumn.DataPropertyName = "DataAlarmeFormatada"
         Me.DataAlarmeFormatadDataGridViewTextBoxColumn.HeaderText = "Data"
         Me.DataAlarmeFormatadDataGridViewTextBoxColumn.Name = "DataAlarmeFormatadDataGridViewTextBoxColumn"
         Me.DataAlarmeFormatadDataGridViewTextBoxColumn.ReadOnly = True
