@@ -31,7 +31,7 @@ Public Class ServicoDeIntegracao
         Envie("BINA_RECEBIDA", Canal, Bina)
     End Sub
 
-    Public Sub EnvieMsgchamadaFinalizada(ByVal Canal As Integer, ByVal Arquivo As String)
+    Public Sub EnvieMsgChamadaFinalizada(ByVal Canal As Integer, ByVal Arquivo As String)
         Envie("CHAMADA_FINALIZADA", Canal, Arquivo)
     End Sub
 

@@ -482,7 +482,7 @@ Public Class GerenteDeGravacao
                                           ByVal ehDesconexaoCaboTelefone As Boolean, ByVal ehEstouroTempoMaximo As Boolean)
         Try
             If ehPercaDeConexao Then
-                LigacaoEmCurso.CodigoOcorrenciaDuranteGravacao = OcorrenciasLansaroMultilinhas.PercaDeconexao
+                LigacaoEmCurso.CodigoOcorrenciaDuranteGravacao = OcorrenciasLansaroMultilinhas.PercaDeConexao
             ElseIf ehDesconexaoCaboTelefone Then
                 LigacaoEmCurso.CodigoOcorrenciaDuranteGravacao = OcorrenciasLansaroMultilinhas.FioTelefoneDesconectado
             ElseIf ehEstouroTempoMaximo Then
@@ -542,7 +542,7 @@ Public Class GerenteDeGravacao
                 End If
             End If
 
-            ObtenhaServicoDeIntegracao.EnvieMsgchamadaFinalizada(LigacaoEmCurso.NumeroDoCanal, System.IO.Path.Combine(_ConfiguracaoGravacao.CaminhoArquivoDeAudio, LigacaoEmCurso.NomeDoArquivo))
+            ObtenhaServicoDeIntegracao.EnvieMsgChamadaFinalizada(LigacaoEmCurso.NumeroDoCanal, System.IO.Path.Combine(_ConfiguracaoGravacao.CaminhoArquivoDeAudio, LigacaoEmCurso.NomeDoArquivo))
         Catch ex As Exception
             LansaroGerenciadorDeExcessoes.RegistreExcessao(ex, "")
         End Try

@@ -36,7 +36,7 @@ Namespace Enumeradores
         SemOcorrencia = 0
         HardwareLigado = 1
         HardwareDesligadoInesperadamente = 2
-        PercaDeconexao = 2
+        PercaDeConexao = 2
         InicializacaoSistema = 3
         FinalizacaoSistema = 4
         FioTelefoneDesconectado = 5
