@@ -14,7 +14,7 @@ Namespace Enumeradores
         Gravador_Analogico = 6
         FSK = 7
         Gerenciador = 8
-        Gerenciador_de_Servio = 9
+        Gerenciador_de_Servico = 9
         Rastreio = 10
         RastreioIP = 11
         RastreioE1 = 12
@@ -36,7 +36,7 @@ Namespace Enumeradores
         SemOcorrencia = 0
         HardwareLigado = 1
         HardwareDesligadoInesperadamente = 2
-        PercaDeconexao = 2
+        PercaDeConexao = 2
         InicializacaoSistema = 3
         FinalizacaoSistema = 4
         FioTelefoneDesconectado = 5
@@ -50,7 +50,7 @@ Namespace Enumeradores
         Identificada = 4
     End Enum
 
-    Public Enum FomatoArquivoGravacao
+    Public Enum FormatoArquivoGravacao
         Wav = 1
         Mp3 = 2
     End Enum
