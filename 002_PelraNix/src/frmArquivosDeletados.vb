@@ -2,7 +2,7 @@ Imports Lansaro_Componentes.ObjetosDeNegocio
 
 Public Class frmArquivosDeletados
 
-    Private _ControladorDeTela As ControladorDetelaGravacoesDeletadas
+    Private _ControladorDeTela As ControladorDeTelaGravacoesDeletadas
 
     Public Sub New()
         InitializeComponent()
@@ -84,9 +84,9 @@ Public Class frmArquivosDeletados
     ''' Created on the first click and reused for the form's lifetime; the controller gets this form
     ''' to read the filters and load the results.
     ''' </summary>
-    Private Function ObtenhaControlador() As ControladorDetelaGravacoesDeletadas
+    Private Function ObtenhaControlador() As ControladorDeTelaGravacoesDeletadas
         If _ControladorDeTela Is Nothing Then
-            _ControladorDeTela = New ControladorDetelaGravacoesDeletadas(Me)
+            _ControladorDeTela = New ControladorDeTelaGravacoesDeletadas(Me)
 
         End If
 

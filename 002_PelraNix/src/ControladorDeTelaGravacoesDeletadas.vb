@@ -9,7 +9,7 @@ Imports Lansaro_Componentes.Excessoes
 ''' Controller that lists deleted recordings from the database, from the system logs, or from both.
 ''' Files are merged by name.
 ''' </summary>
-Public Class ControladorDetelaGravacoesDeletadas
+Public Class ControladorDeTelaGravacoesDeletadas
     Private _Tela As frmArquivosDeletados
 
     Private _ServicoDeLigacaoDeletada As ServicoDeLigacaoDeletada = Nothing
