@@ -27,7 +27,7 @@ Public Class MDIParent1
         End If
     End Sub
 
-    Private Sub ExitToolsStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click
+    Private Sub ExitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ExitToolStripMenuItem.Click
         ' Closing the MDI parent first raises FormClosing on every child, and any child that
         ' cancels keeps the whole window open.
         Me.Close()

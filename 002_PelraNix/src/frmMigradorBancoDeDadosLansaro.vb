@@ -81,7 +81,7 @@ Public Class frmMigradorBancoDeDadosLansaro
         Me.txtDiretorioDestino.Clear()
     End Sub
 
-    Private Sub btoDirOrigem_Click_1(ByVal sender As Object, ByVal e As System.EventArgs) Handles btoDirOrigem.Click
+    Private Sub btoDirOrigem_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btoDirOrigem.Click
         Dim Dialog As New FolderBrowserDialog
         Dim Seleciona As DialogResult
 

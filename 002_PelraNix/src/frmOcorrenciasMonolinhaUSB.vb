@@ -119,7 +119,7 @@ Public Class frmOcorrenciasMonolinhaUSB
         LimpaTela()
     End Sub
 
-    Private Sub rdchkEstouroTempoMaximo_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub rdEstouroTempoMaximo_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         LimpaTela()
     End Sub
 End Class
