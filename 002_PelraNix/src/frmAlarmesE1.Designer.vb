@@ -48,7 +48,7 @@ Partial Class frmAlarmesE1
         Me.AlarmeE1BindingSource = New System.Windows.Forms.BindingSource(Me.components)
         Me.CodigoAlarmeDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.StatusAlarmeDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.DataAlarmeFormatadDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.DataAlarmeFormatadaDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.HoraAlarmeFormatadaDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.DescricaoOcorrenciaDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.ArquivoEmGravacaoDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -247,7 +247,7 @@ Partial Class frmAlarmesE1
         '
         Me.grdAlarmes.AutoGenerateColumns = False
         Me.grdAlarmes.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.grdAlarmes.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.CodigoAlarmeDataGridViewTextBoxColumn, Me.StatusAlarmeDataGridViewTextBoxColumn, Me.DataAlarmeFormatadDataGridViewTextBoxColumn, Me.HoraAlarmeFormatadaDataGridViewTextBoxColumn, Me.DescricaoOcorrenciaDataGridViewTextBoxColumn, Me.ArquivoEmGravacaoDataGridViewTextBoxColumn})
+        Me.grdAlarmes.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.CodigoAlarmeDataGridViewTextBoxColumn, Me.StatusAlarmeDataGridViewTextBoxColumn, Me.DataAlarmeFormatadaDataGridViewTextBoxColumn, Me.HoraAlarmeFormatadaDataGridViewTextBoxColumn, Me.DescricaoOcorrenciaDataGridViewTextBoxColumn, Me.ArquivoEmGravacaoDataGridViewTextBoxColumn})
         Me.grdAlarmes.DataSource = Me.AlarmeE1BindingSource
         Me.grdAlarmes.Location = New System.Drawing.Point(12, 160)
         Me.grdAlarmes.Name = "grdAlarmes"
@@ -292,12 +292,12 @@ Partial Class frmAlarmesE1
         Me.StatusAlarmeDataGridViewTextBoxColumn.ReadOnly = True
         Me.StatusAlarmeDataGridViewTextBoxColumn.Width = 60
         '
-        'DataAlarmeFormatadDataGridViewTextBoxColumn
+        'DataAlarmeFormatadaDataGridViewTextBoxColumn
         '
-        Me.DataAlarmeFormatadDataGridViewTextBoxColumn.DataPropertyName = "DataAlarmeFormatad"
-        Me.DataAlarmeFormatadDataGridViewTextBoxColumn.HeaderText = "Data"
-        Me.DataAlarmeFormatadDataGridViewTextBoxColumn.Name = "DataAlarmeFormatadDataGridViewTextBoxColumn"
-        Me.DataAlarmeFormatadDataGridViewTextBoxColumn.ReadOnly = True
+        Me.DataAlarmeFormatadaDataGridViewTextBoxColumn.DataPropertyName = "DataAlarmeFormatad"
+        Me.DataAlarmeFormatadaDataGridViewTextBoxColumn.HeaderText = "Data"
+        Me.DataAlarmeFormatadaDataGridViewTextBoxColumn.Name = "DataAlarmeFormatadaDataGridViewTextBoxColumn"
+        Me.DataAlarmeFormatadaDataGridViewTextBoxColumn.ReadOnly = True
         '
         'HoraAlarmeFormatadaDataGridViewTextBoxColumn
         '
@@ -382,7 +382,7 @@ Partial Class frmAlarmesE1
     Friend WithEvents AlarmeE1BindingSource As System.Windows.Forms.BindingSource
     Friend WithEvents CodigoAlarmeDataGridViewTextBoxColumn As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents StatusAlarmeDataGridViewTextBoxColumn As System.Windows.Forms.DataGridViewTextBoxColumn
-    Friend WithEvents DataAlarmeFormatadDataGridViewTextBoxColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents DataAlarmeFormatadaDataGridViewTextBoxColumn As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents HoraAlarmeFormatadaDataGridViewTextBoxColumn As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents DescricaoOcorrenciaDataGridViewTextBoxColumn As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents ArquivoEmGravacaoDataGridViewTextBoxColumn As System.Windows.Forms.DataGridViewTextBoxColumn

@@ -47,7 +47,7 @@ Partial Class frmOcorrenciasLiner
         Me.rdInterrupcaoRecebimentoPacotes = New System.Windows.Forms.RadioButton()
         Me.rdPerdaConexaoCentral = New System.Windows.Forms.RadioButton()
         Me.rdPercaConexaoRede = New System.Windows.Forms.RadioButton()
-        Me.SeriaHardwareDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.SerialHardwareDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.grdOcorLiner = New System.Windows.Forms.DataGridView()
         Me.DataGridViewTextBoxColumn3 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.DataGridViewTextBoxColumn2 = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -261,13 +261,13 @@ Partial Class frmOcorrenciasLiner
         Me.rdPercaConexaoRede.Text = "Perda de Conexão com a Rede"
         Me.rdPercaConexaoRede.UseVisualStyleBackColor = True
         '
-        'SeriaHardwareDataGridViewTextBoxColumn
+        'SerialHardwareDataGridViewTextBoxColumn
         '
-        Me.SeriaHardwareDataGridViewTextBoxColumn.DataPropertyName = "SeriaHardware"
-        Me.SeriaHardwareDataGridViewTextBoxColumn.HeaderText = "Serial Hard."
-        Me.SeriaHardwareDataGridViewTextBoxColumn.Name = "SeriaHardwareDataGridViewTextBoxColumn"
-        Me.SeriaHardwareDataGridViewTextBoxColumn.ReadOnly = True
-        Me.SeriaHardwareDataGridViewTextBoxColumn.Width = 150
+        Me.SerialHardwareDataGridViewTextBoxColumn.DataPropertyName = "SeriaHardware"
+        Me.SerialHardwareDataGridViewTextBoxColumn.HeaderText = "Serial Hard."
+        Me.SerialHardwareDataGridViewTextBoxColumn.Name = "SerialHardwareDataGridViewTextBoxColumn"
+        Me.SerialHardwareDataGridViewTextBoxColumn.ReadOnly = True
+        Me.SerialHardwareDataGridViewTextBoxColumn.Width = 150
         '
         'grdOcorLiner
         '
@@ -277,7 +277,7 @@ Partial Class frmOcorrenciasLiner
         Me.grdOcorLiner.AllowUserToResizeRows = False
         Me.grdOcorLiner.AutoGenerateColumns = False
         Me.grdOcorLiner.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.grdOcorLiner.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.SeriaHardwareDataGridViewTextBoxColumn, Me.DataInicioOcorrenciaDataGridViewTextBoxColumn, Me.HoraOcorrenciaFormatadaDataGridViewTextBoxColumn, Me.NumeroDoCanalDataGridViewTextBoxColumn, Me.DescricaoOcorrenciaDataGridViewTextBoxColumn})
+        Me.grdOcorLiner.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.SerialHardwareDataGridViewTextBoxColumn, Me.DataInicioOcorrenciaDataGridViewTextBoxColumn, Me.HoraOcorrenciaFormatadaDataGridViewTextBoxColumn, Me.NumeroDoCanalDataGridViewTextBoxColumn, Me.DescricaoOcorrenciaDataGridViewTextBoxColumn})
         Me.grdOcorLiner.DataSource = Me.OcorrenciaBindingSource1
         Me.grdOcorLiner.Location = New System.Drawing.Point(5, 144)
         Me.grdOcorLiner.Name = "grdOcorLiner"
@@ -348,7 +348,7 @@ Partial Class frmOcorrenciasLiner
     Friend WithEvents rdInterrupcaoRecebimentoPacotes As System.Windows.Forms.RadioButton
     Friend WithEvents rdPerdaConexaoCentral As System.Windows.Forms.RadioButton
     Friend WithEvents rdPercaConexaoRede As System.Windows.Forms.RadioButton
-    Friend WithEvents SeriaHardwareDataGridViewTextBoxColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents SerialHardwareDataGridViewTextBoxColumn As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents grdOcorLiner As System.Windows.Forms.DataGridView
     Friend WithEvents DataGridViewTextBoxColumn3 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents DataGridViewTextBoxColumn2 As System.Windows.Forms.DataGridViewTextBoxColumn

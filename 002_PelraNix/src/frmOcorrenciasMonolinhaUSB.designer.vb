@@ -42,7 +42,7 @@ Partial Class frmOcorrenciasMonolinhaUSB
         Me.Label1 = New System.Windows.Forms.Label()
         Me.DataGridViewTextBoxColumn1 = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.DataGridViewTextBoxColumn4 = New System.Windows.Forms.DataGridViewTextBoxColumn()
-        Me.SeriaHardwareDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.SerialHardwareDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.DataInicioOcorrenciaDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.HoraOcorrenciaFormatadaDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.NumeroDoCanalDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -120,7 +120,7 @@ Partial Class frmOcorrenciasMonolinhaUSB
         Me.grdOcorMonolinhaUSB.AllowUserToResizeRows = False
         Me.grdOcorMonolinhaUSB.AutoGenerateColumns = False
         Me.grdOcorMonolinhaUSB.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.grdOcorMonolinhaUSB.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.SeriaHardwareDataGridViewTextBoxColumn, Me.DataInicioOcorrenciaDataGridViewTextBoxColumn, Me.HoraOcorrenciaFormatadaDataGridViewTextBoxColumn, Me.NumeroDoCanalDataGridViewTextBoxColumn, Me.DescricaoOcorrenciaDataGridViewTextBoxColumn})
+        Me.grdOcorMonolinhaUSB.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.SerialHardwareDataGridViewTextBoxColumn, Me.DataInicioOcorrenciaDataGridViewTextBoxColumn, Me.HoraOcorrenciaFormatadaDataGridViewTextBoxColumn, Me.NumeroDoCanalDataGridViewTextBoxColumn, Me.DescricaoOcorrenciaDataGridViewTextBoxColumn})
         Me.grdOcorMonolinhaUSB.DataSource = Me.OcorrenciaBindingSource1
         Me.grdOcorMonolinhaUSB.Location = New System.Drawing.Point(5, 144)
         Me.grdOcorMonolinhaUSB.Name = "grdOcorMonolinhaUSB"
@@ -217,13 +217,13 @@ Partial Class frmOcorrenciasMonolinhaUSB
         Me.DataGridViewTextBoxColumn4.Name = "DataGridViewTextBoxColumn4"
         Me.DataGridViewTextBoxColumn4.Width = 300
         '
-        'SeriaHardwareDataGridViewTextBoxColumn
+        'SerialHardwareDataGridViewTextBoxColumn
         '
-        Me.SeriaHardwareDataGridViewTextBoxColumn.DataPropertyName = "SeriaHardware"
-        Me.SeriaHardwareDataGridViewTextBoxColumn.HeaderText = "Serial Hard."
-        Me.SeriaHardwareDataGridViewTextBoxColumn.Name = "SeriaHardwareDataGridViewTextBoxColumn"
-        Me.SeriaHardwareDataGridViewTextBoxColumn.ReadOnly = True
-        Me.SeriaHardwareDataGridViewTextBoxColumn.Width = 150
+        Me.SerialHardwareDataGridViewTextBoxColumn.DataPropertyName = "SeriaHardware"
+        Me.SerialHardwareDataGridViewTextBoxColumn.HeaderText = "Serial Hard."
+        Me.SerialHardwareDataGridViewTextBoxColumn.Name = "SerialHardwareDataGridViewTextBoxColumn"
+        Me.SerialHardwareDataGridViewTextBoxColumn.ReadOnly = True
+        Me.SerialHardwareDataGridViewTextBoxColumn.Width = 150
         '
         'DataInicioOcorrenciaDataGridViewTextBoxColumn
         '
@@ -324,7 +324,7 @@ Partial Class frmOcorrenciasMonolinhaUSB
     Friend WithEvents rdConGravador As System.Windows.Forms.RadioButton
     Friend WithEvents GroupBox1 As System.Windows.Forms.GroupBox
     Friend WithEvents rdPercaConexaoGrv As System.Windows.Forms.RadioButton
-    Friend WithEvents SeriaHardwareDataGridViewTextBoxColumn As System.Windows.Forms.DataGridViewTextBoxColumn
+    Friend WithEvents SerialHardwareDataGridViewTextBoxColumn As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents DataGridViewTextBoxColumn2 As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents DataInicioOcorrenciaDataGridViewTextBoxColumn As System.Windows.Forms.DataGridViewTextBoxColumn
     Friend WithEvents DataGridViewTextBoxColumn3 As System.Windows.Forms.DataGridViewTextBoxColumn

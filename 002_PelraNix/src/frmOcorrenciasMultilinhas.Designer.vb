@@ -43,7 +43,7 @@ Partial Class frmOcorrenciasMultilinhas
         Me.OcorrenciaBindingSource = New System.Windows.Forms.BindingSource(Me.components)
         Me.GraficoOcorrencias = New System.Windows.Forms.DataVisualization.Charting.Chart()
         Me.grdOcorMultilinhas = New System.Windows.Forms.DataGridView()
-        Me.SeriaHardwareDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
+        Me.SerialHardwareDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.DataInicioOcorrenciaDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.HoraOcorrenciaFormatadaDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
         Me.NumeroDoCanalDataGridViewTextBoxColumn = New System.Windows.Forms.DataGridViewTextBoxColumn()
@@ -220,7 +220,7 @@ Partial Class frmOcorrenciasMultilinhas
         Me.grdOcorMultilinhas.AllowUserToResizeRows = False
         Me.grdOcorMultilinhas.AutoGenerateColumns = False
         Me.grdOcorMultilinhas.ColumnHeadersHeightSizeMode = System.Windows.Forms.DataGridViewColumnHeadersHeightSizeMode.AutoSize
-        Me.grdOcorMultilinhas.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.SeriaHardwareDataGridViewTextBoxColumn, Me.DataInicioOcorrenciaDataGridViewTextBoxColumn, Me.HoraOcorrenciaFormatadaDataGridViewTextBoxColumn, Me.NumeroDoCanalDataGridViewTextBoxColumn, Me.DescricaoOcorrenciaDataGridViewTextBoxColumn})
+        Me.grdOcorMultilinhas.Columns.AddRange(New System.Windows.Forms.DataGridViewColumn() {Me.SerialHardwareDataGridViewTextBoxColumn, Me.DataInicioOcorrenciaDataGridViewTextBoxColumn, Me.HoraOcorrenciaFormatadaDataGridViewTextBoxColumn, Me.NumeroDoCanalDataGridViewTextBoxColumn, Me.DescricaoOcorrenciaDataGridViewTextBoxColumn})
         Me.grdOcorMultilinhas.DataSource = Me.OcorrenciaBindingSource1
         Me.grdOcorMultilinhas.Location = New System.Drawing.Point(1, 139)
         Me.grdOcorMultilinhas.Name = "grdOcorMultilinhas"
@@ -229,13 +229,13 @@ Partial Class frmOcorrenciasMultilinhas
         Me.grdOcorMultilinhas.Size = New System.Drawing.Size(1043, 277)
         Me.grdOcorMultilinhas.TabIndex = 8
         '
-        'SeriaHardwareDataGridViewTextBoxColumn
+        'SerialHardwareDataGridViewTextBoxColumn
         '
-        Me.SeriaHardwareDataGridViewTextBoxColumn.DataPropertyName = "SeriaHardware"
-        Me.SeriaHardwareDataGridViewTextBoxColumn.HeaderText = "Serial Hard."
-        Me.SeriaHardwareDataGridViewTextBoxColumn.Name = "SeriaHardwareDataGridViewTextBoxColumn"
-        Me.SeriaHardwareDataGridViewTextBoxColumn.ReadOnly = True
-        Me.SeriaHardwareDataGridViewTextBoxColumn.Width = 150
+        Me.SerialHardwareDataGridViewTextBoxColumn.DataPropertyName = "SeriaHardware"
+        Me.SerialHardwareDataGridViewTextBoxColumn.HeaderText = "Serial Hard."
+        Me.SerialHardwareDataGridViewTextBoxColumn.Name = "SerialHardwareDataGridViewTextBoxColumn"
+        Me.SerialHardwareDataGridViewTextBoxColumn.ReadOnly = True
+        Me.SerialHardwareDataGridViewTextBoxColumn.Width = 150
         '
         'DataInicioOcorrenciaDataGridViewTextBoxColumn
         '
@@ -325,7 +325,7 @@ Partial Class frmOcorrenciasMultilinhas
     Friend WithEvents OcorrenciaBindingSource1 As BindingSource
     Friend WithEvents DataGridViewTextBoxColumn2 As DataGridViewTextBoxColumn
     Friend WithEvents DescricaoOcorrenciaDataGridViewTextBoxColumn As DataGridViewTextBoxColumn
-    Friend WithEvents SeriaHardwareDataGridViewTextBoxColumn As DataGridViewTextBoxColumn
+    Friend WithEvents SerialHardwareDataGridViewTextBoxColumn As DataGridViewTextBoxColumn
     Friend WithEvents DataInicioOcorrenciaDataGridViewTextBoxColumn As DataGridViewTextBoxColumn
     Friend WithEvents HoraOcorrenciaFormatadaDataGridViewTextBoxColumn As DataGridViewTextBoxColumn
     Friend WithEvents NumeroDoCanalDataGridViewTextBoxColumn As DataGridViewTextBoxColumn
