@@ -149,21 +149,21 @@ Public Class ControladorDeTelaDeMigracaoDeContatos
 
         If String.IsNullOrEmpty(Arquivo) Then
             _Tela.ExibaMsgErro("O arquivo de banco de dados de origem deve ser informado.")
-            _Tela.ColocaFocaArquivoOrigem()
+            _Tela.ColocaFocoArquivoOrigem()
             Return False
         End If
 
         Dim fi As New FileInfo(Arquivo)
         If Not fi.Exists Then
             _Tela.ExibaMsgErro("O arquivo de banco de dados de origem informado não é válido.")
-            _Tela.ColocaFocaArquivoOrigem()
+            _Tela.ColocaFocoArquivoOrigem()
             Return False
         End If
 
         ' Only .mdb and .mdf are accepted. This keeps ObtenhaTipoBanco from returning 0.
         If Not String.Equals(fi.Extension, ".MDB", StringComparison.CurrentCultureIgnoreCase) AndAlso Not String.Equals(fi.Extension, ".MDF", StringComparison.CurrentCultureIgnoreCase) Then
             _Tela.ExibaMsgErro("Arquivo de banco de dados informado deve ser access ou Sql Server.")
-            _Tela.ColocaFocaArquivoOrigem()
+            _Tela.ColocaFocoArquivoOrigem()
             Return False
         End If
 

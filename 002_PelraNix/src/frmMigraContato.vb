@@ -51,7 +51,7 @@ Public Class frmMigraContato
         MsgBox(Msg, MsgBoxStyle.Information, "Lansaro - Gerenciador de suporte")
     End Sub
 
-    Public Sub ColocaFocaArquivoOrigem()
+    Public Sub ColocaFocoArquivoOrigem()
         ArquivoOrigem = ""
         txtOrigem.Focus()
     End Sub
