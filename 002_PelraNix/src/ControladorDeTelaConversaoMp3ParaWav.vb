@@ -19,11 +19,11 @@ Public Class ControladorDeTelaConversaoMp3ParaWav
 
             Dim Arquivo As String = _Tela.ArquivoParaConversao.Replace(".mp3", ".wav")
 
-            Using ReadLer As New Mp3FileReader(_Tela.ArquivoParaConversao)
+            Using Leitor As New Mp3FileReader(_Tela.ArquivoParaConversao)
                 UtilBarraDeProgressao.AtualizeBarraDeProgressao()
 
                 ' CreateWaveFile reads the MP3 reader to its end and writes the decoded audio as WAV.
-                WaveFileWriter.CreateWaveFile(Arquivo, ReadLer)
+                WaveFileWriter.CreateWaveFile(Arquivo, Leitor)
             End Using
             UtilBarraDeProgressao.FinalizeBarraDeProgressao()
             _Tela.LimpaTela()

@@ -116,8 +116,8 @@ Public Class ControladorDeTelaDeMigracaoDeBancoDeDados
             ' Any exception while building or checking the path is reported as the file not being
             ' found.
             Try
-                Dim StrConexaoAcess As String = Path.Combine(_Tela.CaminhoDeDestino, "Lansaro.mdb")
-                Dim bancoDeDados As FileInfo = New FileInfo(StrConexaoAcess)
+                Dim CaminhoDoBancoAccess As String = Path.Combine(_Tela.CaminhoDeDestino, "Lansaro.mdb")
+                Dim bancoDeDados As FileInfo = New FileInfo(CaminhoDoBancoAccess)
                 If Not bancoDeDados.Exists Then
                     _Tela.ExibaMsgAdvertencia("O arquivo Lansaro.mdb não foi encontrado no diretório de destino. Verifique!")
                     Return False

@@ -40,19 +40,19 @@ Public Class ControladorDeTelaDeOcorrenciasLiner
 
     ''' <summary>
     ''' The chart has 31 points, for days 1 to 31. For example, two occurrences on day 3 put 2 in
-    ''' Array(2).
+    ''' Quantidades(2).
     ''' </summary>
     Private Sub CarregaEixoX(ByVal Lista As List(Of Ocorrencia))
-        Dim Array(30) As Double
+        Dim Quantidades(30) As Double
         For Intervalo As Integer = 1 To 31
             If DiaExiste(Lista, Intervalo) Then
-                Array(Intervalo - 1) = ObtenhaQuantidadeDeOcorrenciasNoMesmoDia(Lista, Intervalo)
+                Quantidades(Intervalo - 1) = ObtenhaQuantidadeDeOcorrenciasNoMesmoDia(Lista, Intervalo)
             Else
-                Array(Intervalo - 1) = 0
+                Quantidades(Intervalo - 1) = 0
             End If
         Next
 
-        UtilGrafico.SetEixoX(Array)
+        UtilGrafico.SetEixoX(Quantidades)
 
     End Sub
 

@@ -96,12 +96,12 @@ Public Class ControladorDeTelaGravacoesDeletadas
 
         ' The time is read as H:M:S. A non-numeric part or an out-of-range value throws, and the
         ' outer Try then stops the whole search.
-        Dim Intervaloporhora As Integer = CInt(Hora.Split(":")(0))
-        Dim IntervalorPorMin As Integer = CInt(Hora.Split(":")(1))
-        Dim IntervalorPorSegundo As Integer = CInt(Hora.Split(":")(2))
+        Dim Horas As Integer = CInt(Hora.Split(":")(0))
+        Dim Minutos As Integer = CInt(Hora.Split(":")(1))
+        Dim Segundos As Integer = CInt(Hora.Split(":")(2))
 
 
-        Dim ObjetoData As New Date(NovoAno, NovoMes, NovoDia, Intervaloporhora, IntervalorPorMin, IntervalorPorSegundo)
+        Dim ObjetoData As New Date(NovoAno, NovoMes, NovoDia, Horas, Minutos, Segundos)
         Dim ObjetoLigacao As Ligacao = UtilArquivoWavLansaro.ObtenhaObjetoLigacaoPeloNomeDoArquivo(Arquivo)
         ' When no call can be found for the file, the number is blank.
         Dim Bina As String = If(ObjetoLigacao IsNot Nothing, ObjetoLigacao.NumeroDaBina, "")
