@@ -186,7 +186,6 @@ Public Class ControladorDeTelaDeArquivosNaoFinalizados
     ''' Always False, so FinalizeArquivoWav always gets False as its first argument.
     ''' </summary>
     Private Function PossuiFsk() As Boolean
-        Dim ConfiguracaoGeral As New ServicoDeConfiguracaoGeral
         Return False
     End Function
 

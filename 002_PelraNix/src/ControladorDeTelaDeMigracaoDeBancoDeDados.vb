@@ -318,7 +318,7 @@ Public Class ControladorDeTelaDeMigracaoDeBancoDeDados
         Dim DataInicio As Date = New Date(2000, 1, 1)
         Dim DataFim As Date = Now
         Dim ExibirRegistroExcluido As Boolean = False
-        Dim DadosPesquisaDeLigacao As New DadosPesquisaDeLigacao(ExibirTransferidas, ExibirRejeitadas, ExibirRegistrosComAudio, _
+        Return New DadosPesquisaDeLigacao(ExibirTransferidas, ExibirRejeitadas, ExibirRegistrosComAudio, _
                                                                  CodigoEmpresa, _
                                                                  CodigoOperador, _
                                                                  CodigoSupervisor, _
@@ -329,7 +329,6 @@ Public Class ControladorDeTelaDeMigracaoDeBancoDeDados
                                                                  NumeroDeFone, _
                                                                  NomecampanhaEou, _
                                                                  DataInicio, DataFim, ExibirRegistroExcluido)
-        Return DadosPesquisaDeLigacao
     End Function
 
     Private Function ehArquivoLansaroAntigo(Nome As FileInfo) As Boolean

@@ -93,17 +93,13 @@ Public Class ControladorDeTelaDeOcorrenciasMonolinhaUSB
     ''' </summary>
     Private Function VerifiqueOcorrencia(ByVal Ocorrencia As Ocorrencia) As Boolean
 
-        Dim Verificacao01 = If(_Tela.PercaConexaoGravador AndAlso Ocorrencia.CodigoOcorrencia.Equals(1), True, False)
-        If Verificacao01 Then Return True
+        If _Tela.PercaConexaoGravador AndAlso Ocorrencia.CodigoOcorrencia.Equals(1) Then Return True
 
-        Dim Verificacao02 = If(_Tela.ConexaoGravador AndAlso Ocorrencia.CodigoOcorrencia.Equals(2), True, False)
-        If Verificacao02 Then Return True
+        If _Tela.ConexaoGravador AndAlso Ocorrencia.CodigoOcorrencia.Equals(2) Then Return True
 
-        Dim Verificacao03 = If(_Tela.AberturaSoft AndAlso Ocorrencia.CodigoOcorrencia.Equals(5), True, False)
-        If Verificacao03 Then Return True
+        If _Tela.AberturaSoft AndAlso Ocorrencia.CodigoOcorrencia.Equals(5) Then Return True
 
-        Dim Verificacao04 = If(_Tela.FechamentoSoft AndAlso Ocorrencia.CodigoOcorrencia.Equals(6), True, False)
-        If Verificacao04 Then Return True
+        If _Tela.FechamentoSoft AndAlso Ocorrencia.CodigoOcorrencia.Equals(6) Then Return True
 
         Return False
     End Function

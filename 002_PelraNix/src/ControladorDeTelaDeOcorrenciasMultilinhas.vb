@@ -91,11 +91,9 @@ Public Class ControladorDeTelaDeOcorrenciasMultilinhas
     ''' </summary>
     Private Function VerifiqueOcorrencia(ByVal Ocorrencia As Ocorrencia) As Boolean
 
-        Dim Verificacao01 = If(_Tela.PercaConexaoGravador AndAlso Ocorrencia.CodigoOcorrencia.Equals(2), True, False)
-        If Verificacao01 Then Return True
+        If _Tela.PercaConexaoGravador AndAlso Ocorrencia.CodigoOcorrencia.Equals(2) Then Return True
 
-        Dim Verificacao02 = If(_Tela.ConexaoGravador AndAlso Ocorrencia.CodigoOcorrencia.Equals(1), True, False)
-        If Verificacao02 Then Return True
+        If _Tela.ConexaoGravador AndAlso Ocorrencia.CodigoOcorrencia.Equals(1) Then Return True
 
         If _Tela.AberturaSoftGravacao Then
             If Ocorrencia.CodigoOcorrencia.Equals(3) Then Return True
