@@ -27,7 +27,7 @@ Public Class ControladorDeTelaDeOcorrenciasMonolinhaUSB
             Dim Lista As List(Of Ocorrencia)
             Dim Servico As New ServicoDeOcorrencia
             UtilBarraDeProgressao.AtualizeBarraDeProgressao()
-            Lista = Servico.ObtenhaOcorrencias(1, _Tela.DataDeInicio, _Tela.DataDeFim)
+            Lista = Servico.ObtenhaOcorrencias(ProdutosLansaro.Gravador_GMR, _Tela.DataDeInicio, _Tela.DataDeFim)
             ' Filtering happens before both the grid and the chart, so the two always show the
             ' same set of occurrences.
             FiltraListaDataFim(Lista)

@@ -26,7 +26,7 @@ Public Class ControladorDeTelaDeOcorrenciasMultilinhas
             Dim Lista As List(Of Ocorrencia)
             Dim Servico As New ServicoDeOcorrencia
             UtilBarraDeProgressao.AtualizeBarraDeProgressao()
-            Lista = Servico.ObtenhaOcorrencias(2, _Tela.DataDeInicio, _Tela.DataDeFim)
+            Lista = Servico.ObtenhaOcorrencias(ProdutosLansaro.GravadorMultiLinhas, _Tela.DataDeInicio, _Tela.DataDeFim)
             ' The list is filtered in place before the grid and the chart read it, so both views
             ' agree.
             FiltraListaDataFim(Lista)
