@@ -61,7 +61,7 @@ Public Class ControladorDeTelaDeMigracaoDeBancoDeDados
     ''' stored database configuration.
     ''' </summary>
     Public Function ObtenhaStrConexao(TipoBanco As Integer) As String
-        If TipoBanco = 1 Then
+        If TipoBanco = TipoDeBancoDeDados.Access Then
             If System.Environment.Is64BitOperatingSystem Then
                 Return String.Format("Provider=Microsoft.ACE.OLEDB.12.0;Data Source={0};Jet OLEDB:Database Password=DB_PASSWORD_PLACEHOLDER;", Path.Combine(_Tela.CaminhoDeDestino, "Lansaro.mdb"))
             Else
@@ -75,9 +75,9 @@ Public Class ControladorDeTelaDeMigracaoDeBancoDeDados
     ''' When several options are set, Access wins, then MySQL. The result is 0 when none is set.
     ''' </summary>
     Private Function ObtenhaTipoBanco() As Integer
-        If _Tela.ehAccess Then Return 1
-        If _Tela.EhMySql Then Return 2
-        If _Tela.EhSqlServer Then Return 3
+        If _Tela.ehAccess Then Return TipoDeBancoDeDados.Access
+        If _Tela.EhMySql Then Return TipoDeBancoDeDados.MySql
+        If _Tela.EhSqlServer Then Return TipoDeBancoDeDados.SqlServer
         Return 0
     End Function
 
@@ -137,9 +137,9 @@ Public Class ControladorDeTelaDeMigracaoDeBancoDeDados
     Private Function CheckStringConexao() As Boolean
         Dim StrConexao As String = ObtenhaStrConexao(ObtenhaTipoBanco())
         Dim TipoBanco As String = ""
-        If ObtenhaTipoBanco() = 1 Then TipoBanco = "Access"
-        If ObtenhaTipoBanco() = 2 Then TipoBanco = "MySql"
-        If ObtenhaTipoBanco() = 3 Then TipoBanco = "Sql Server"
+        If ObtenhaTipoBanco() = TipoDeBancoDeDados.Access Then TipoBanco = "Access"
+        If ObtenhaTipoBanco() = TipoDeBancoDeDados.MySql Then TipoBanco = "MySql"
+        If ObtenhaTipoBanco() = TipoDeBancoDeDados.SqlServer Then TipoBanco = "Sql Server"
         If Not Lansaro_Componentes.Servicos.ServicoDeConfiguracaoBancoDeDados.TesteConexaoBancoDeDados(StrConexao) Then
             _Tela.ExibaMsgAdvertencia(String.Format("O banco de dados {0} ainda não foi configurado corretamente. È necessário executar a configuração deste banco para migração", TipoBanco))
             Return False

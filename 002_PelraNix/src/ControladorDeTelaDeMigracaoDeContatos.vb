@@ -174,7 +174,7 @@ Public Class ControladorDeTelaDeMigracaoDeContatos
     Private Function ObtenhaStrConexaoOrigem() As String
         Dim Tipo As Integer = ObtenhaTipoBanco()
 
-        If Tipo = 1 Then
+        If Tipo = TipoDeBancoDeDados.Access Then
             ' The Jet 4.0 provider exists only for 32-bit processes, so 64-bit processes use ACE 12.0 instead.
             If Environment.Is64BitProcess Then
                 Return String.Format("Provider=Microsoft.ACE.OLEDB.12.0;Data Source={0};Jet OLEDB:Database Password=<database-password>;", _Tela.ArquivoOrigem)
@@ -197,9 +197,9 @@ Public Class ControladorDeTelaDeMigracaoDeContatos
         ' The mapping is 1 for Access and 3 for SQL Server. Any other extension gives 0.
         Select Case Fi.Extension.ToUpper
             Case ".MDB"
-                Return 1
+                Return TipoDeBancoDeDados.Access
             Case ".MDF"
-                Return 3
+                Return TipoDeBancoDeDados.SqlServer
             Case Else
                 Return 0
         End Select
