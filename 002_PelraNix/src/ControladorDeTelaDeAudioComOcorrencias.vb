@@ -76,10 +76,10 @@ Public Class ControladorDeTelaDeAudioComOcorrencias
             Return False
         End If
         Select Case Ligacao.CodigoOcorrenciaDuranteGravacao
-            Case 2 : Return _Tela.VerificaPercaConexaoGravador
-            Case 4 : Return _Tela.VerificaFechamentoSoftwareGravacao
-            Case 7 : Return _Tela.VerificaEstouroTempoMaximoGravacao
-            Case 5 : Return _Tela.VerificaDesconexaoLinhaTelefonica
+            Case OcorrenciasLansaroMultilinhas.PercaDeconexao : Return _Tela.VerificaPercaConexaoGravador
+            Case OcorrenciasLansaroMultilinhas.FinalizacaoSistema : Return _Tela.VerificaFechamentoSoftwareGravacao
+            Case OcorrenciasLansaroMultilinhas.EstouroTempoMaximo : Return _Tela.VerificaEstouroTempoMaximoGravacao
+            Case OcorrenciasLansaroMultilinhas.FioTelefoneDesconectado : Return _Tela.VerificaDesconexaoLinhaTelefonica
             Case 6 : Return _Tela.VerificaErroNoSistema
             Case Else : Return False
         End Select

@@ -91,20 +91,20 @@ Public Class ControladorDeTelaDeOcorrenciasMultilinhas
     ''' </summary>
     Private Function VerifiqueOcorrencia(ByVal Ocorrencia As Ocorrencia) As Boolean
 
-        If _Tela.PercaConexaoGravador AndAlso Ocorrencia.CodigoOcorrencia.Equals(2) Then Return True
+        If _Tela.PercaConexaoGravador AndAlso Ocorrencia.CodigoOcorrencia.Equals(OcorrenciasLansaroMultilinhas.PercaDeconexao) Then Return True
 
-        If _Tela.ConexaoGravador AndAlso Ocorrencia.CodigoOcorrencia.Equals(1) Then Return True
+        If _Tela.ConexaoGravador AndAlso Ocorrencia.CodigoOcorrencia.Equals(OcorrenciasLansaroMultilinhas.HardwareLigado) Then Return True
 
         If _Tela.AberturaSoftGravacao Then
-            If Ocorrencia.CodigoOcorrencia.Equals(3) Then Return True
+            If Ocorrencia.CodigoOcorrencia.Equals(OcorrenciasLansaroMultilinhas.InicializacaoSistema) Then Return True
         End If
 
         If _Tela.FechamentoSoftGravacao Then
-            If Ocorrencia.CodigoOcorrencia.Equals(4) Then Return True
+            If Ocorrencia.CodigoOcorrencia.Equals(OcorrenciasLansaroMultilinhas.FinalizacaoSistema) Then Return True
         End If
 
         If _Tela.LinhaBaixaOuDesconectada Then
-            If Ocorrencia.CodigoOcorrencia.Equals(5) Then Return True
+            If Ocorrencia.CodigoOcorrencia.Equals(OcorrenciasLansaroMultilinhas.FioTelefoneDesconectado) Then Return True
         End If
 
         Return False
