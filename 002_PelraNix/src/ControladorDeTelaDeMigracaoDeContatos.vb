@@ -149,21 +149,21 @@ Public Class ControladorDeTelaDeMigracaoDeContatos
 
         If String.IsNullOrEmpty(Arquivo) Then
             _Tela.ExibaMsgErro("O arquivo de banco de dados de origem deve ser informado.")
-            _Tela.ColocaFocaArquivoOrigem()
+            _Tela.ColocaFocoArquivoOrigem()
             Return False
         End If
 
         Dim fi As New FileInfo(Arquivo)
         If Not fi.Exists Then
             _Tela.ExibaMsgErro("O arquivo de banco de dados de origem informado não é válido.")
-            _Tela.ColocaFocaArquivoOrigem()
+            _Tela.ColocaFocoArquivoOrigem()
             Return False
         End If
 
         ' Only .mdb and .mdf are accepted. This keeps ObtenhaTipoBanco from returning 0.
         If Not String.Equals(fi.Extension, ".MDB", StringComparison.CurrentCultureIgnoreCase) AndAlso Not String.Equals(fi.Extension, ".MDF", StringComparison.CurrentCultureIgnoreCase) Then
             _Tela.ExibaMsgErro("Arquivo de banco de dados informado deve ser access ou Sql Server.")
-            _Tela.ColocaFocaArquivoOrigem()
+            _Tela.ColocaFocoArquivoOrigem()
             Return False
         End If
 
@@ -174,7 +174,7 @@ Public Class ControladorDeTelaDeMigracaoDeContatos
     Private Function ObtenhaStrConexaoOrigem() As String
         Dim Tipo As Integer = ObtenhaTipoBanco()
 
-        If Tipo = 1 Then
+        If Tipo = TipoDeBancoDeDados.Access Then
             ' The Jet 4.0 provider exists only for 32-bit processes, so 64-bit processes use ACE 12.0 instead.
             If Environment.Is64BitProcess Then
                 Return String.Format("Provider=Microsoft.ACE.OLEDB.12.0;Data Source={0};Jet OLEDB:Database Password=<database-password>;", _Tela.ArquivoOrigem)
@@ -197,9 +197,9 @@ Public Class ControladorDeTelaDeMigracaoDeContatos
         ' The mapping is 1 for Access and 3 for SQL Server. Any other extension gives 0.
         Select Case Fi.Extension.ToUpper
             Case ".MDB"
-                Return 1
+                Return TipoDeBancoDeDados.Access
             Case ".MDF"
-                Return 3
+                Return TipoDeBancoDeDados.SqlServer
             Case Else
                 Return 0
         End Select

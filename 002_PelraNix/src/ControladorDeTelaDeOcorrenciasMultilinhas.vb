@@ -26,7 +26,7 @@ Public Class ControladorDeTelaDeOcorrenciasMultilinhas
             Dim Lista As List(Of Ocorrencia)
             Dim Servico As New ServicoDeOcorrencia
             UtilBarraDeProgressao.AtualizeBarraDeProgressao()
-            Lista = Servico.ObtenhaOcorrencias(2, _Tela.DataDeInicio, _Tela.DataDeFim)
+            Lista = Servico.ObtenhaOcorrencias(ProdutosLansaro.GravadorMultiLinhas, _Tela.DataDeInicio, _Tela.DataDeFim)
             ' The list is filtered in place before the grid and the chart read it, so both views
             ' agree.
             FiltraListaDataFim(Lista)
@@ -91,22 +91,20 @@ Public Class ControladorDeTelaDeOcorrenciasMultilinhas
     ''' </summary>
     Private Function VerifiqueOcorrencia(ByVal Ocorrencia As Ocorrencia) As Boolean
 
-        Dim Verificacao01 = If(_Tela.PercaConexaoGravador AndAlso Ocorrencia.CodigoOcorrencia.Equals(2), True, False)
-        If Verificacao01 Then Return True
+        If _Tela.PercaConexaoGravador AndAlso Ocorrencia.CodigoOcorrencia.Equals(OcorrenciasLansaroMultilinhas.PercaDeConexao) Then Return True
 
-        Dim Verificacao02 = If(_Tela.ConexaoGravador AndAlso Ocorrencia.CodigoOcorrencia.Equals(1), True, False)
-        If Verificacao02 Then Return True
+        If _Tela.ConexaoGravador AndAlso Ocorrencia.CodigoOcorrencia.Equals(OcorrenciasLansaroMultilinhas.HardwareLigado) Then Return True
 
         If _Tela.AberturaSoftGravacao Then
-            If Ocorrencia.CodigoOcorrencia.Equals(3) Then Return True
+            If Ocorrencia.CodigoOcorrencia.Equals(OcorrenciasLansaroMultilinhas.InicializacaoSistema) Then Return True
         End If
 
         If _Tela.FechamentoSoftGravacao Then
-            If Ocorrencia.CodigoOcorrencia.Equals(4) Then Return True
+            If Ocorrencia.CodigoOcorrencia.Equals(OcorrenciasLansaroMultilinhas.FinalizacaoSistema) Then Return True
         End If
 
         If _Tela.LinhaBaixaOuDesconectada Then
-            If Ocorrencia.CodigoOcorrencia.Equals(5) Then Return True
+            If Ocorrencia.CodigoOcorrencia.Equals(OcorrenciasLansaroMultilinhas.FioTelefoneDesconectado) Then Return True
         End If
 
         Return False
